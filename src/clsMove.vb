@@ -122,7 +122,7 @@ Imports System.ComponentModel
     ''' This Property gets/sets the  Data of Block
     ''' </summary>
     ''' <remarks>Chacking of Data is done after setting</remarks>
-    Default Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
+    Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
 
         Get
             ' With btmSetVal 1 nothing is appended and lmData is returned unchanged.
@@ -569,7 +569,7 @@ End Class
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Default Public Overrides Overloads Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
+    Public Overrides Overloads Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
             ' Same layout as the proportional block, with integral time in place of bias; field
             ' order must match the setter.

@@ -181,7 +181,7 @@ Imports System.ComponentModel
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Default Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
+    Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
             ' With btmSetVal 1 nothing is appended and lmData is returned as it stands.
             If btmSetVal <> 1 Then

@@ -126,7 +126,7 @@ Public Class clsRetentiveCounterDown
     ''' <value>List of Bytes</value>
     ''' <returns> List of Bytes for PRESET</returns>
     ''' <remarks></remarks>
-    Default Overrides Property lpData(ByVal btmSetVal As Byte) As List(Of Byte)
+    Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
             'Create Template : Always create template. It will automatically decide if memory 
             'alloc is required or not

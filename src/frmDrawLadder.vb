@@ -1,5 +1,19 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmDrawLadder
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1288,4 +1302,131 @@ Partial Public Class frmDrawLadder
 
     End Sub
 
+    Friend WithEvents MdiChildMenuBar As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileProjectConfig As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePrinterSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePrintSelect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePrintPreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileSend As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator30 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditUndo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditRedo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditInsertLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditDeleteLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditSelectAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditInsertLineComment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditExpandLad As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator34 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditJump As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditJumpLineNo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditJumpTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditJumpBottom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditJumpBeginingofLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditJumpEndOfLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditJumpPreviesBlock As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditJumpNextBlock As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEditFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditFindNext As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditFindAndReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarStandardToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarCompileToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarDebugToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarGSMToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewStatusbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuViewProjectWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewPropertyWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewInfoWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuViewShowIoWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewShowComments As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewShowPopupComments As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuViewZoomIn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewZoomOut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewMasterPhoneBook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsCompile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuToolsTransfer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransferPcToDevice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransferDeviceToPc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransferStartDevice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransferStopDevice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolUpdateFirware As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuToolsClockSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsComSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuToolsPasswordSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDebug As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDebugOnlineOffLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDebugContineousScan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDebugSingleScan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDbgStopScan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDbgScanTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDbgResetScantime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDbgDeviceInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuExecuteAddWatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator24 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuPointer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuConnect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuDelConnTool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator28 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuUndo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuRedo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator23 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuInsert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuSelectAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator32 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuInsertComment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator25 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuExpandLad As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator33 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ctxtmnuAddWatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxtmnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents hsbDrawLad As System.Windows.Forms.HScrollBar
+    Friend WithEvents vsbDrawLad As System.Windows.Forms.VScrollBar
+    Friend WithEvents ttIndicator As System.Windows.Forms.ToolTip
+    Friend WithEvents UndoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

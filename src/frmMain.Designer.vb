@@ -1,5 +1,19 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmMain
     Inherits Crownwood.DotNetMagic.Forms.DotNetMagicForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1020,4 +1034,107 @@ Partial Class frmMain
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents BottomToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents TopToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents RightToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents LeftToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents ContentPanel As System.Windows.Forms.ToolStripContentPanel
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents tlcToolStripContainer As System.Windows.Forms.ToolStripContentPanel
+    Friend WithEvents StatusBar As System.Windows.Forms.StatusStrip
+    Friend WithEvents staMenuDescriptionlbl As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents staMenuModeLbl As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents staMenuTransferPrg As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents staLadderXYPlotter As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents dlgFileOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents dlgFileSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents DocPrint As System.Drawing.Printing.PrintDocument
+    Friend WithEvents dlgPageSetup As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents dlgPrint As System.Windows.Forms.PrintDialog
+    Friend WithEvents dlgPrintPreview As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents hlpHelp As System.Windows.Forms.HelpProvider
+    Friend WithEvents MasterPhoneBookToolbar As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents DebugToolBar As System.Windows.Forms.ToolStrip
+    Friend WithEvents tlbOnLineOffLine As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbContScanbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbExeSingleScanbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbStopScanbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbScanTime As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents tlbResetScanTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlbDeviceInfo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CompileToolbar As System.Windows.Forms.ToolStrip
+    Friend WithEvents tlbCompilebtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator30 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbPcToDevicebtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbDeviceToPcbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbTransferClockbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbPlcStartbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbPlcStoptbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StandardToolbar As System.Windows.Forms.ToolStrip
+    Friend WithEvents tlbNewbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbOpenbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSavebtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSendbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator23 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbPrintbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbPrintPreviewbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator25 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbCutbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbCopybtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbPastebtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbInsertbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbDeletebtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbClearbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbUndobtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbRedobtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbFindbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator28 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbZoomInbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbZoomOutbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbHelpbtn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MdiParentMenuBar As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileRecentFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarStandardToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarCompileToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarDebugToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewToolbarGSMToolbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewStatusbar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewProjectWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewPropertyWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewInfoWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewShowIoWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewShowMasterPhoneBook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransfer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransferDeviceToPc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransferStartDevice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsTransferStopDevice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolUpdateFirware As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuToolsClockSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsComSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDebug As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDbgScanTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDbgResetScantime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDbgDeviceInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpContent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents flpMenuToolBar As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents dlgFileSaveBackup As System.Windows.Forms.SaveFileDialog
 End Class
