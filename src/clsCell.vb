@@ -12,6 +12,14 @@ Imports System.ComponentModel
     'SUMMARY: This class represents the base class for all cells placed on the
     '   sequence.  All other cell classes inherit this class
 
+    ''' <summary>
+    ''' The kinds of record a block's lpData starts with.
+    ''' </summary>
+    Public Enum enmBlocks As Byte
+        Config = 0
+        Arithmetic_Modulo = 1
+    End Enum
+
     'SUMMARY:   A shared reference to the containing grid
     Public Shared omGrid As clsGrid
 

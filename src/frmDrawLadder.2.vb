@@ -400,4 +400,192 @@ Partial Public Class frmDrawLadder
     Private Sub frmDrawLadder_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
+    '''**********************************************************************************************************************
+    ''' <summary>
+    ''' The rectangle dragged on the ladder, Nothing while no drag is under way.
+    ''' </summary>
+    '''**********************************************************************************************************************
+    Private omSelectTool As clsSelectTool
+    Private ptmDragStart As Point
+
+    ''' <summary>
+    ''' An editor with an empty ladder, its unsaved flag and its history.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        omLadderData = New clsGrid
+        MyApp = New clsSaveFlag(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Blocks drawn in the rung as contacts; every other block ends its rows at the right.
+    ''' </summary>
+    Private Shared Function IsContactBlock(ByVal ovCell As clsCell) As Boolean
+        Return TypeOf ovCell Is clsContact Or TypeOf ovCell Is clsInput Or TypeOf ovCell Is clsNotContact Or _
+            TypeOf ovCell Is clsPosEdgContact Or TypeOf ovCell Is ClsNegEdgContact Or TypeOf ovCell Is ClsFirstScanContact
+    End Function
+
+    ''' <summary>
+    ''' Places a block at a grid position. A contact block takes that cell; a contact reads the
+    ''' coil placed last (the overflow flag while none is) and an input block the device's first
+    ''' input. Any other block takes one row per input pin in the last column, each a clsCoilPin,
+    ''' and the next index among the blocks of its type.
+    ''' </summary>
+    Public Sub PlaceBlock(ByVal ovBlock As clsCell, ByVal ptvPos As Point)
+        Dim lmBlocks As List(Of clsCoil) = omLadderData.GetBlocks()
+        If TypeOf ovBlock Is clsContact Then
+            Dim ovCoil As clsCoil = omLadderData.omCoilColl.omOverflowFlg
+            For Each ovPlaced As clsCoil In lmBlocks
+                If Not IsContactBlock(ovPlaced) Then ovCoil = ovPlaced
+            Next
+            CType(ovBlock, clsContact).opSfbType = ovCoil
+            ovBlock.strpName = ovCoil.strpName
+            ovBlock.uspIndex = ovCoil.uspIndex
+        ElseIf TypeOf ovBlock Is clsInput Then
+            CType(ovBlock, clsInput).opSfbType = CType(omLadderData.omCoilColl.almCoilColl(0), ArrayList)(0)
+        End If
+        If IsContactBlock(ovBlock) Then
+            omLadderData(ptvPos) = ovBlock
+        Else
+            Dim ovCoil As clsCoil = CType(ovBlock, clsCoil)
+            For Each ovPlaced As clsCoil In lmBlocks
+                If ovPlaced.GetType() Is ovCoil.GetType() AndAlso ovPlaced.btmBlockType = ovCoil.btmBlockType Then ovCoil.uspIndex += 1US
+            Next
+            If ptvPos.Y + ovCoil.uspNumOfIps > omLadderData.almContact.Count Then
+                omLadderData.AddRows(ptvPos.Y + ovCoil.uspNumOfIps - omLadderData.almContact.Count)
+            End If
+            For usvPin As UShort = 0 To CUShort(ovCoil.uspNumOfIps - 1)
+                omLadderData(New Point(clsGrid.NUM_OF_COLUMNS - 1, ptvPos.Y + usvPin)) = New clsCoilPin(omLadderData, ovCoil, usvPin)
+            Next
+        End If
+        MyApp.SaveUndoRedoFlag = True
+        UpdateScrollBars()
+        picDrawLadder.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Fits the scroll bars to the ladder and to the rows the editor shows.
+    ''' </summary>
+    Private Sub UpdateScrollBars()
+        omLadderData.usmVisibleRows = CUShort(Math.Max(1, picDrawLadder.Height \ clsGrid.CELL_HEIGHT))
+        vsbDrawLad.Maximum = Math.Max(0, omLadderData.almContact.Count - 1)
+        vsbDrawLad.LargeChange = omLadderData.usmVisibleRows
+        vsbDrawLad.Value = Math.Min(omLadderData.ptmScreenStart.Y, vsbDrawLad.Maximum)
+        hsbDrawLad.Maximum = clsGrid.NUM_OF_COLUMNS - 1
+        hsbDrawLad.LargeChange = Math.Max(1, picDrawLadder.Width \ clsGrid.CELL_WIDTH)
+    End Sub
+
+    Private Sub frmDrawLadder_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        If omLadderData IsNot Nothing Then UpdateScrollBars()
+    End Sub
+
+    Private Sub vsbDrawLad_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles vsbDrawLad.Scroll
+        omLadderData.ptmScreenStart.Y = e.NewValue
+        picDrawLadder.Invalidate()
+    End Sub
+
+    Private Sub hsbDrawLad_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles hsbDrawLad.Scroll
+        omLadderData.ptmScreenStart.X = e.NewValue
+        picDrawLadder.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the left rail and every visible cell by its own Draw, the cursor, and the rectangle
+    ''' being dragged.
+    ''' </summary>
+    Private Sub picDrawLadder_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles picDrawLadder.Paint
+        clsCell.omGrid = omLadderData
+        omLadderData.grfmGraphics = e.Graphics
+        Dim ptlStart As Point = omLadderData.ptmScreenStart
+        If ptlStart.X = 0 Then e.Graphics.DrawLine(omLadderData.omEditPen, 0, 0, 0, picDrawLadder.Height)
+        For ilRow As Integer = ptlStart.Y To Math.Min(omLadderData.almContact.Count - 1, ptlStart.Y + omLadderData.usmVisibleRows)
+            For ilCol As Integer = ptlStart.X To clsGrid.NUM_OF_COLUMNS - 1
+                omLadderData(New Point(ilCol, ilRow)).Draw(New Point((ilCol - ptlStart.X) * clsGrid.CELL_WIDTH, (ilRow - ptlStart.Y) * clsGrid.CELL_HEIGHT))
+            Next
+        Next
+        e.Graphics.DrawRectangle(Pens.Gray, (omLadderData.ptmGridCursor.X - ptlStart.X) * clsGrid.CELL_WIDTH, _
+            (omLadderData.ptmGridCursor.Y - ptlStart.Y) * clsGrid.CELL_HEIGHT, clsGrid.CELL_WIDTH - 1, clsGrid.CELL_HEIGHT - 1)
+        If omSelectTool IsNot Nothing Then omSelectTool.Draw(e.Graphics)
+    End Sub
+
+    Private Sub picDrawLadder_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles picDrawLadder.MouseDown
+        ptmDragStart = e.Location
+        If e.Button = MouseButtons.Left Then omSelectTool = New clsSelectTool(e.X, e.Y, e.X, e.Y)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the cell under the pointer in the status bar, and follows a drag with the dashed
+    ''' rectangle.
+    ''' </summary>
+    Private Sub picDrawLadder_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles picDrawLadder.MouseMove
+        If omLadderData.IsCursorInRange(e.Location) Then
+            Dim ptlCell As Point = omLadderData.PointToCell(e.Location)
+            frmMain.staLadderXYPlotter.Text = "X: " & ptlCell.X & "  Y: " & ptlCell.Y
+        End If
+        If omSelectTool IsNot Nothing Then
+            omSelectTool.NewPoint(e.X, e.Y)
+            picDrawLadder.Invalidate()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A click selects the cell under the pointer, or places there the block chosen in the
+    ''' library tree; the end of a drag takes the rectangle away.
+    ''' </summary>
+    Private Sub picDrawLadder_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles picDrawLadder.MouseUp
+        omSelectTool = Nothing
+        If Math.Abs(e.X - ptmDragStart.X) < 4 And Math.Abs(e.Y - ptmDragStart.Y) < 4 Then ClickCell(e.Location)
+        picDrawLadder.Invalidate()
+    End Sub
+
+    Public Sub ClickCell(ByVal ptvPoint As Point)
+        If Not omLadderData.IsCursorInRange(ptvPoint) Then Exit Sub
+        Dim ptlCell As Point = omLadderData.PointToCell(ptvPoint)
+        Dim ovBlock As clsCell = Nothing
+        If Not omLadderData.blnRunOrEditMode Then ovBlock = frmSfbToolsWindow.CreateBlock(omLadderData)
+        If ovBlock IsNot Nothing Then
+            frmSfbToolsWindow.ilmChosenTag = 0
+            PlaceBlock(ovBlock, ptlCell)
+        End If
+        omLadderData.GetCellUnderCursor(ptlCell)
+        ShowConfigureWindow()
+    End Sub
+
+    ''' <summary>
+    ''' PageUp and PageDown move the visible rows by a page.
+    ''' </summary>
+    Private Sub frmDrawLadder_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+        Select Case e.KeyCode
+            Case Keys.PageUp
+                PageUpFunctionality()
+            Case Keys.PageDown
+                PageDownFunctionality()
+            Case Else
+                Exit Sub
+        End Select
+        UpdateScrollBars()
+        picDrawLadder.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Makes the cell under the cursor the current cell and sets the context menu for it.
+    ''' </summary>
+    Private Sub ContextHandler(ByVal sender As Object, ByVal e As EventArgs)
+        omLadderData.GetCellObj(omLadderData.ptmGridCursor)
+        ShowConfigureWindow()
+    End Sub
+    ''' <summary>
+    ''' Sets, changes or removes the ladder's password: the current password must be given, and
+    ''' the new one typed twice must match; an empty new one removes it. The password mark shows
+    ''' while one is set. Returns the message of a refusal, "" when done.
+    ''' </summary>
+    Public Function SetPassword(ByVal strvOld As String, ByVal strvNew As String, ByVal strvConfirm As String) As String
+        If strvOld <> omLadderData.strmPassword Then Return ResrcF.GetString("msgWrongPassword")
+        If strvNew <> strvConfirm Then Return ResrcF.GetString("msgPasswordMismatch")
+        omLadderData.strmPassword = strvNew
+        mnuPass.Visible = strvNew <> ""
+        MyApp.SaveUndoRedoFlag = True
+        frmMain.UpdateSavebtn()
+        Return ""
+    End Function
 End Class ' frmDrawLadder

@@ -2,10 +2,54 @@
 ''' Class Name        : frmMain
 ''' 
 ''' <summary>
-''' The MDI parent window of the program: its menu bar, toolbars and status bar.
+''' The MDI parent window of the program: its menu bar, toolbars and status bar, the ladder
+''' editors, the tools window and the information window.
 ''' </summary>
 '''**********************************************************************************************************************
 Public Class frmMain
+
+    ''' <summary>
+    ''' The start: an editor with an empty ladder, and the tools window with the block library.
+    ''' </summary>
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        OpenEditor()
+        frmSfbToolsWindow.MdiParent = Me
+        frmSfbToolsWindow.Show()
+        frmSfbToolsWindow.Location = New Point(0, 0)
+        Dim ovProjectPanel As New clsProjectPanelView
+        ovProjectPanel.ProjectName = ResrcF.GetString("304")
+        ovProjectPanel.Show()
+        frmSfbToolsWindow.treSfbProjectTreeView.ExpandAll()
+        frmInfoWindow.MdiParent = Me
+        frmInfoWindow.Show()
+        frmInfoWindow.Location = New Point(frmSfbToolsWindow.Width, ActiveChild().Bottom)
+    End Sub
+
+    ''' <summary>
+    ''' Opens a new ladder editor as a child window, its captions from Main.Strings.
+    ''' </summary>
+    Public Function OpenEditor() As frmDrawLadder
+        Dim frmEditor As New frmDrawLadder
+        frmEditor.MdiParent = Me
+        Dim ovLanguage As New UpdateLanguage
+        ovLanguage.LoadResStrings(frmEditor)
+        frmEditor.Show()
+        frmEditor.Location = New Point(frmSfbToolsWindow.Width, 0)
+        Return frmEditor
+    End Function
+
+    ''' <summary>
+    ''' Enables Save while the active ladder has changes not saved.
+    ''' </summary>
+    Public Sub UpdateSavebtn()
+        Dim frmEditor As frmDrawLadder = ActiveChild()
+        tlbSavebtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.MyApp.SaveUndoRedoFlag
+        If frmEditor IsNot Nothing Then frmEditor.mnuFileSave.Enabled = tlbSavebtn.Enabled
+    End Sub
+
+    Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click, tlbNewbtn.Click
+        OpenEditor()
+    End Sub
 
     ''' <summary>
     ''' mnuFileExit_Click: File > Exit ends the program.

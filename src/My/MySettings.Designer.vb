@@ -43,6 +43,27 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("16")> _
+        Public Property NumOfInputs() As UShort
+            Get
+                Return CType(Me("NumOfInputs"), UShort)
+            End Get
+            Set(ByVal value As UShort)
+                Me("NumOfInputs") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("16")> _
+        Public Property NumOfOutputs() As UShort
+            Get
+                Return CType(Me("NumOfOutputs"), UShort)
+            End Get
+            Set(ByVal value As UShort)
+                Me("NumOfOutputs") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,157 @@
+''' <summary>
+''' The ladder: rows of cells (almContact(row)(column)), the coils and modules of the device, the
+''' cursor and the drawing primitives the cells draw themselves with. Cells are CELL_WIDTH wide and
+''' CELL_HEIGHT high, with the rung at y = 30 in each cell.
+''' </summary>
+Public Class clsGrid
+    Public Enum enmMathsCoil As Byte
+        DATA_LENTIFIER = 0
+        OR_ = 1
+    End Enum
+
+    Public Const CELL_WIDTH As Integer = 95
+    Public Const CELL_HEIGHT As Integer = 60
+    Public Const NUM_OF_COLUMNS As Integer = 10
+    Private Const NUM_OF_ROWS As Integer = 30
+
+    Public blnRunOrEditMode As Boolean
+    Public blnmShowComments As Boolean
+    Public almContact As New ArrayList
+    Public omContact As clsCell
+    Public omCoilColl As clsCoilCollection
+    Public omModuleColl As New clsModuleCollection
+    Public lmLocalVarColl As New List(Of clsVar)
+    Public almAnaIpRegCollBuff As New List(Of clsVar)
+    Public almAnaOpRegCollBuff As New List(Of clsVar)
+    Public ptmScreenStart As Point
+    Public ptmCursor As Point
+    Public ptmGridCursor As Point
+    Public usmVisibleRows As UShort = 10
+    ''' <summary>
+    ''' The ladder's password, "" while none is set.
+    ''' </summary>
+    Public strmPassword As String = ""
+    ''' <summary>
+    ''' The surface the cells draw on, set by the editor before it draws them.
+    ''' </summary>
+    Public grfmGraphics As Graphics
+
+    Public omEditPen As New Pen(Color.Black, 1)
+    Public omBackImagePen As New Pen(Color.LightGray, 1)
+    Public omSimulationTruePen As New Pen(Color.Red, 2)
+    Public omSimulationFalsePen As New Pen(Color.Blue, 1)
+    Public omEditBrush As Brush = Brushes.Black
+    Public omRunBrush As Brush = Brushes.Red
+    Private omFont As New Font("Arial", 7.5)
+
+    ''' <summary>
+    ''' An empty ladder of NUM_OF_ROWS rows of blank cells.
+    ''' </summary>
+    Public Sub New()
+        omCoilColl = New clsCoilCollection(Me)
+        AddRows(NUM_OF_ROWS)
+    End Sub
+
+    ''' <summary>
+    ''' Appends rows of blank cells at the bottom of the ladder.
+    ''' </summary>
+    Public Sub AddRows(ByVal ivCount As Integer)
+        For ilRow As Integer = 1 To ivCount
+            Dim almRow As New ArrayList
+            For ilCol As Integer = 1 To NUM_OF_COLUMNS
+                almRow.Add(New clsBlankSpace(Me))
+            Next
+            almContact.Add(almRow)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The cell at a grid position (column, row).
+    ''' </summary>
+    Default Public Property Item(ByVal ptvPos As Point) As clsCell
+        Get
+            Return CType(CType(almContact(ptvPos.Y), ArrayList)(ptvPos.X), clsCell)
+        End Get
+        Set(ByVal value As clsCell)
+            CType(almContact(ptvPos.Y), ArrayList)(ptvPos.X) = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The blocks of the ladder, each once, in rung order.
+    ''' </summary>
+    Public Function GetBlocks() As List(Of clsCoil)
+        Dim lmBlocks As New List(Of clsCoil)
+        For Each almRow As ArrayList In almContact
+            For Each ovCell As clsCell In almRow
+                If TypeOf ovCell Is clsCoilPin Then ovCell = CType(ovCell, clsCoilPin).SfbCoil
+                If TypeOf ovCell Is clsCoil AndAlso Not lmBlocks.Contains(CType(ovCell, clsCoil)) Then lmBlocks.Add(CType(ovCell, clsCoil))
+            Next
+        Next
+        Return lmBlocks
+    End Function
+
+    ''' <summary>
+    ''' Makes the cell at the grid position the current cell (omContact).
+    ''' </summary>
+    Public Sub GetCellObj(ByVal ptvPos As Point)
+        omContact = Me(ptvPos)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the cursor to the grid position and makes its cell the current cell.
+    ''' </summary>
+    Public Sub GetCellUnderCursor(ByVal ptvPos As Point)
+        ptmGridCursor = ptvPos
+        ptmCursor = ptvPos - New Size(ptmScreenStart)
+        GetCellObj(ptvPos)
+    End Sub
+
+    ''' <summary>
+    ''' True when a point of the drawing (in pixels) lies on a cell of the ladder.
+    ''' </summary>
+    Public Function IsCursorInRange(ByVal ptvPos As Point) As Boolean
+        Return ptvPos.X >= 0 And ptvPos.Y >= 0 And ptmScreenStart.X + ptvPos.X \ CELL_WIDTH < NUM_OF_COLUMNS And _
+            ptmScreenStart.Y + ptvPos.Y \ CELL_HEIGHT < almContact.Count
+    End Function
+
+    ''' <summary>
+    ''' The grid position (column, row) of a point of the drawing, in pixels.
+    ''' </summary>
+    Public Function PointToCell(ByVal ptvPos As Point) As Point
+        Return ptmScreenStart + New Size(ptvPos.X \ CELL_WIDTH, ptvPos.Y \ CELL_HEIGHT)
+    End Function
+
+    Public Sub DrawLine(ByVal pen As Pen, ByVal ptvFrom As Point, ByVal ptvTo As Point)
+        grfmGraphics.DrawLine(pen, ptvFrom, ptvTo)
+    End Sub
+
+    Public Sub DrawString(ByVal brush As Brush, ByVal strvText As String, ByVal ptvPos As Point)
+        grfmGraphics.DrawString(strvText, omFont, brush, ptvPos)
+    End Sub
+
+    Public Sub DrawArc(ByVal pen As Pen, ByVal ptvPos As Point, ByVal width As Integer, ByVal height As Integer, ByVal startAngle As Integer, ByVal sweepAngle As Integer)
+        grfmGraphics.DrawArc(pen, ptvPos.X, ptvPos.Y, width, height, startAngle, sweepAngle)
+    End Sub
+
+    ''' <summary>
+    ''' Draws a block as a box over one row for each input pin: the rung into each pin with its
+    ''' name, the output pin names at the right, the block's name and the values it shows.
+    ''' </summary>
+    Public Sub DrawBlock(ByVal ptvPos As Point, ByVal pen As Pen, ByVal lvPinName As List(Of String), ByVal lvOpPinName As List(Of String), ByVal ovCoil As clsCoil)
+        Dim ilRows As Integer = Math.Max(1, lvPinName.Count)
+        Dim rctBox As New Rectangle(ptvPos.X + 30, ptvPos.Y + 8, CELL_WIDTH - 32, ilRows * CELL_HEIGHT - 16)
+        grfmGraphics.DrawRectangle(pen, rctBox)
+        For ilPin As Integer = 0 To ilRows - 1
+            DrawLine(pen, ptvPos + New Size(0, 30 + ilPin * CELL_HEIGHT), ptvPos + New Size(30, 30 + ilPin * CELL_HEIGHT))
+            If ilPin < lvPinName.Count Then DrawString(omEditBrush, lvPinName(ilPin), ptvPos + New Size(32, 23 + ilPin * CELL_HEIGHT))
+        Next
+        For ilPin As Integer = 0 To lvOpPinName.Count - 1
+            DrawString(omEditBrush, lvOpPinName(ilPin), ptvPos + New Size(CELL_WIDTH - 14, 23 + ilPin * CELL_HEIGHT))
+        Next
+        DrawString(omEditBrush, ovCoil(False), ptvPos + New Size(44, 9))
+        For ilParam As Integer = 0 To ovCoil.lmDispParams.Count - 1
+            DrawString(ovCoil.lmDispParams(ilParam).omColour, ovCoil.lmDispParams(ilParam).strmName, ptvPos + New Size(44, 20 + ilParam * 11))
+        Next
+    End Sub
+End Class
