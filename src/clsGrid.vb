@@ -92,6 +92,68 @@ Public Class clsGrid
     End Function
 
     ''' <summary>
+    ''' Starts a simulation: every cell and the overflow flag back to their first state.
+    ''' </summary>
+    Public Sub InitScan()
+        For Each almRow As ArrayList In almContact
+            For Each ovCell As clsCell In almRow
+                ovCell.Init()
+            Next
+        Next
+        omCoilColl.omOverflowFlg.Init()
+    End Sub
+
+    ''' <summary>
+    ''' One scan of the ladder, rung by rung and left to right, each cell by its own Evaluate. The
+    ''' power of a rung starts at the left rail, passes blank cells and connections, and is
+    ''' ANDed with each contact (a pin with only blank cells before it gets none); a contact block's output carries it on. A clsCoilPin feeds the
+    ''' power to its block's pin, and a block is evaluated once, after its last pin is fed. At the
+    ''' end the outputs' image (lmOp(1)) is copied to the outputs (lmOp(0)).
+    ''' </summary>
+    ''' <param name="slvTicks">The time of the scan, in ms.</param>
+    Public Sub Scan(ByVal slvTicks As Long)
+        clsCell.omGrid = Me
+        ousgTmrTickCopy.sdmVal = slvTicks
+        For ilRow As Integer = 0 To almContact.Count - 1
+            Dim blnPower As Boolean = True
+            Dim blnConnected As Boolean = False
+            For ilCol As Integer = 0 To NUM_OF_COLUMNS - 1
+                Dim ptlPos As New Point(ilCol, ilRow)
+                Dim ovCell As clsCell = Me(ptlPos)
+                If TypeOf ovCell Is clsCoilPin Then
+                    Dim ovBlock As clsCoil = CType(CType(ovCell, clsCoilPin).SfbCoil, clsCoil)
+                    FeedPin(ovBlock.GetPin(ovCell.uspIndex), blnPower And blnConnected)
+                    If ovCell.uspIndex = ovBlock.uspNumOfIps - 1 Then ovBlock.Evaluate(New Point(ilCol, ilRow - ovCell.uspIndex))
+                ElseIf TypeOf ovCell Is clsCoil Then
+                    FeedPin(CType(ovCell, clsCoil).GetPin(0), blnPower)
+                    ovCell.Evaluate(ptlPos)
+                    blnPower = ovCell.blnpOutput
+                ElseIf TypeOf ovCell Is clsContact Then
+                    ovCell.Evaluate(ptlPos)
+                    If ovCell.btpType <> clsContact.enmContactType.CONNECTION Then blnPower = blnPower And ovCell.blnpOutput
+                    ovCell.blnpOutput = blnPower
+                End If
+                blnConnected = blnConnected Or Not TypeOf ovCell Is clsBlankSpace
+            Next
+        Next
+        For Each ovBlock As clsCoil In GetBlocks()
+            If TypeOf ovBlock Is clsOutput Then ovBlock.lmOp(0).blnmOp = ovBlock.lmOp(1).blnmOp
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Gives a pin the level of its rung and, for its trigger type, the edge since the previous
+    ''' scan.
+    ''' </summary>
+    Private Shared Sub FeedPin(ByVal ovPin As clsPin, ByVal blnvLevel As Boolean)
+        If ovPin Is Nothing Then Exit Sub
+        Dim blnPrevious As Boolean = ovPin.omLevelTrg.blnmOp
+        ovPin.omLevelTrg.blnmOp = blnvLevel
+        If ovPin.btmTrgType = 1 Then ovPin.omPosEdgeTrg(0).blnmOp = blnvLevel And Not blnPrevious
+        If ovPin.btmTrgType = 2 Then ovPin.omNegEdgeTrg.blnmOp = blnPrevious And Not blnvLevel
+    End Sub
+
+    ''' <summary>
     ''' Makes the cell at the grid position the current cell (omContact).
     ''' </summary>
     Public Sub GetCellObj(ByVal ptvPos As Point)

@@ -415,6 +415,7 @@ Partial Public Class frmDrawLadder
         InitializeComponent()
         omLadderData = New clsGrid
         MyApp = New clsSaveFlag(Me)
+        mnuDbgStopScan.Enabled = False
     End Sub
 
     ''' <summary>
@@ -427,9 +428,9 @@ Partial Public Class frmDrawLadder
 
     ''' <summary>
     ''' Places a block at a grid position. A contact block takes that cell; a contact reads the
-    ''' coil placed last (the overflow flag while none is) and an input block the device's first
-    ''' input. Any other block takes one row per input pin in the last column, each a clsCoilPin,
-    ''' and the next index among the blocks of its type.
+    ''' coil placed last (the overflow flag while none is). A block takes the next index among the
+    ''' blocks of its class, and an input block reads the device input of that index.
+    ''' Any other block takes one row per input pin in the last column, each a clsCoilPin.
     ''' </summary>
     Public Sub PlaceBlock(ByVal ovBlock As clsCell, ByVal ptvPos As Point)
         Dim lmBlocks As List(Of clsCoil) = omLadderData.GetBlocks()
@@ -441,16 +442,19 @@ Partial Public Class frmDrawLadder
             CType(ovBlock, clsContact).opSfbType = ovCoil
             ovBlock.strpName = ovCoil.strpName
             ovBlock.uspIndex = ovCoil.uspIndex
-        ElseIf TypeOf ovBlock Is clsInput Then
-            CType(ovBlock, clsInput).opSfbType = CType(omLadderData.omCoilColl.almCoilColl(0), ArrayList)(0)
+        Else
+            For Each ovPlaced As clsCoil In lmBlocks
+                If ovPlaced.GetType() Is ovBlock.GetType() Then ovBlock.uspIndex += 1US
+            Next
+        End If
+        If TypeOf ovBlock Is clsInput Then
+            Dim almInputs As ArrayList = CType(omLadderData.omCoilColl.almCoilColl(0), ArrayList)
+            CType(ovBlock, clsInput).opSfbType = CType(almInputs(ovBlock.uspIndex Mod almInputs.Count), clsCell)
         End If
         If IsContactBlock(ovBlock) Then
             omLadderData(ptvPos) = ovBlock
         Else
             Dim ovCoil As clsCoil = CType(ovBlock, clsCoil)
-            For Each ovPlaced As clsCoil In lmBlocks
-                If ovPlaced.GetType() Is ovCoil.GetType() AndAlso ovPlaced.btmBlockType = ovCoil.btmBlockType Then ovCoil.uspIndex += 1US
-            Next
             If ptvPos.Y + ovCoil.uspNumOfIps > omLadderData.almContact.Count Then
                 omLadderData.AddRows(ptvPos.Y + ovCoil.uspNumOfIps - omLadderData.almContact.Count)
             End If
@@ -499,8 +503,21 @@ Partial Public Class frmDrawLadder
         Dim ptlStart As Point = omLadderData.ptmScreenStart
         If ptlStart.X = 0 Then e.Graphics.DrawLine(omLadderData.omEditPen, 0, 0, 0, picDrawLadder.Height)
         For ilRow As Integer = ptlStart.Y To Math.Min(omLadderData.almContact.Count - 1, ptlStart.Y + omLadderData.usmVisibleRows)
+            Dim ilFirstCell As Integer = clsGrid.NUM_OF_COLUMNS
+            Dim ilLastCell As Integer = -1
+            For ilCol As Integer = 0 To clsGrid.NUM_OF_COLUMNS - 1
+                If Not TypeOf omLadderData(New Point(ilCol, ilRow)) Is clsBlankSpace Then
+                    ilFirstCell = Math.Min(ilFirstCell, ilCol)
+                    ilLastCell = ilCol
+                End If
+            Next
             For ilCol As Integer = ptlStart.X To clsGrid.NUM_OF_COLUMNS - 1
-                omLadderData(New Point(ilCol, ilRow)).Draw(New Point((ilCol - ptlStart.X) * clsGrid.CELL_WIDTH, (ilRow - ptlStart.Y) * clsGrid.CELL_HEIGHT))
+                Dim ptlPos As New Point((ilCol - ptlStart.X) * clsGrid.CELL_WIDTH, (ilRow - ptlStart.Y) * clsGrid.CELL_HEIGHT)
+                ' A blank cell keeps the route clear: the rung runs through it to the cells after it.
+                If ilCol > ilFirstCell AndAlso ilCol < ilLastCell AndAlso omLadderData(New Point(ilCol, ilRow)).IsRouteClear() Then
+                    omLadderData.DrawLine(omLadderData.omEditPen, ptlPos + New Size(0, 30), ptlPos + New Size(clsGrid.CELL_WIDTH, 30))
+                End If
+                omLadderData(New Point(ilCol, ilRow)).Draw(ptlPos)
             Next
         Next
         e.Graphics.DrawRectangle(Pens.Gray, (omLadderData.ptmGridCursor.X - ptlStart.X) * clsGrid.CELL_WIDTH, _
@@ -542,13 +559,73 @@ Partial Public Class frmDrawLadder
         If Not omLadderData.IsCursorInRange(ptvPoint) Then Exit Sub
         Dim ptlCell As Point = omLadderData.PointToCell(ptvPoint)
         Dim ovBlock As clsCell = Nothing
-        If Not omLadderData.blnRunOrEditMode Then ovBlock = frmSfbToolsWindow.CreateBlock(omLadderData)
+        If Not omLadderData.blnRunOrEditMode Then
+            ovBlock = frmSfbToolsWindow.CreateBlock(omLadderData)
+        ElseIf TypeOf omLadderData(ptlCell) Is clsInput Then
+            ' In simulation a click on an input contact switches the device input it reads.
+            Dim ovInput As clsCell = CType(omLadderData(ptlCell), clsInput).opSfbType
+            ovInput.blnpOutput = Not ovInput.blnpOutput
+        End If
         If ovBlock IsNot Nothing Then
             frmSfbToolsWindow.ilmChosenTag = 0
             PlaceBlock(ovBlock, ptlCell)
         End If
         omLadderData.GetCellUnderCursor(ptlCell)
         ShowConfigureWindow()
+    End Sub
+
+    Private WithEvents tmrScan As New Timer
+    Private swmScanTime As New Stopwatch
+
+    ''' <summary>
+    ''' Enters simulation: the cells start again, the cells draw with the simulation pens, no
+    ''' block is placed and the file commands are hidden.
+    ''' </summary>
+    Private Sub StartSimulation()
+        If omLadderData.blnRunOrEditMode Then Exit Sub
+        omLadderData.blnRunOrEditMode = True
+        blnmSim = True
+        omLadderData.InitScan()
+        swmScanTime.Restart()
+        FileSubMenuVisible(False)
+        mnuDbgStopScan.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' One scan of the ladder, timed since the previous one, and its drawing.
+    ''' </summary>
+    Private Sub RunScan()
+        omLadderData.Scan(swmScanTime.ElapsedMilliseconds)
+        swmScanTime.Restart()
+        picDrawLadder.Invalidate()
+    End Sub
+
+    Private Sub tmrScan_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrScan.Tick
+        RunScan()
+    End Sub
+
+    Public Sub SingleScan() Handles mnuDebugSingleScan.Click
+        StartSimulation()
+        tmrScan.Stop()
+        RunScan()
+    End Sub
+
+    Public Sub ContinuousScan() Handles mnuDebugContineousScan.Click
+        StartSimulation()
+        tmrScan.Interval = 100
+        tmrScan.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Leaves simulation for edit mode.
+    ''' </summary>
+    Public Sub StopScan() Handles mnuDbgStopScan.Click
+        tmrScan.Stop()
+        omLadderData.blnRunOrEditMode = False
+        blnmSim = False
+        FileSubMenuVisible(True)
+        mnuDbgStopScan.Enabled = False
+        picDrawLadder.Invalidate()
     End Sub
 
     ''' <summary>

@@ -20,6 +20,7 @@ Public Class frmMain
         ovProjectPanel.ProjectName = ResrcF.GetString("304")
         ovProjectPanel.Show()
         frmSfbToolsWindow.treSfbProjectTreeView.ExpandAll()
+        frmSfbToolsWindow.treSfbProjectTreeView.Nodes(0).EnsureVisible()
         frmInfoWindow.MdiParent = Me
         frmInfoWindow.Show()
         frmInfoWindow.Location = New Point(frmSfbToolsWindow.Width, ActiveChild().Bottom)
@@ -49,6 +50,18 @@ Public Class frmMain
 
     Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click, tlbNewbtn.Click
         OpenEditor()
+    End Sub
+
+    Private Sub tlbExeSingleScanbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbExeSingleScanbtn.Click
+        ActiveChild().SingleScan()
+    End Sub
+
+    Private Sub tlbContScanbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbContScanbtn.Click
+        ActiveChild().ContinuousScan()
+    End Sub
+
+    Private Sub tlbStopScanbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbStopScanbtn.Click
+        ActiveChild().StopScan()
     End Sub
 
     ''' <summary>
