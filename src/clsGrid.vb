@@ -13,6 +13,7 @@ Public Class clsGrid
     Public Const CELL_HEIGHT As Integer = 60
     Public Const NUM_OF_COLUMNS As Integer = 10
     Private Const NUM_OF_ROWS As Integer = 30
+    Private Const NUM_OF_ANALOG_REGS As Integer = 4
 
     Public blnRunOrEditMode As Boolean
     Public blnmShowComments As Boolean
@@ -45,12 +46,26 @@ Public Class clsGrid
     Private omFont As New Font("Arial", 7.5)
 
     ''' <summary>
-    ''' An empty ladder of NUM_OF_ROWS rows of blank cells.
+    ''' An empty ladder of NUM_OF_ROWS rows of blank cells, with the device's analog registers.
     ''' </summary>
     Public Sub New()
         omCoilColl = New clsCoilCollection(Me)
         AddRows(NUM_OF_ROWS)
+        For ilReg As Integer = 0 To NUM_OF_ANALOG_REGS - 1
+            almAnaIpRegCollBuff.Add(AnalogRegister("AI", ilReg))
+            almAnaOpRegCollBuff.Add(AnalogRegister("AO", ilReg))
+        Next
     End Sub
+
+    ''' <summary>
+    ''' A WORD register of the device's analog inputs or outputs.
+    ''' </summary>
+    Private Shared Function AnalogRegister(ByVal strvKey As String, ByVal ilvIndex As Integer) As clsVar
+        Dim ovReg As New clsVar(clsArithmeticAdd.GetTypeData("WORD"))
+        ovReg.Name = ResrcF.GetString(strvKey) & ilvIndex
+        ovReg.btmSourceType = enmItemType.Addr
+        Return ovReg
+    End Function
 
     ''' <summary>
     ''' Appends rows of blank cells at the bottom of the ladder.

@@ -338,6 +338,7 @@ Partial Public Class frmDrawLadder
             blnShowPropertyWindow = True
 
         End If
+        If blnShowPropertyWindow Then frmMain.ShowToolWindow(frmPropertyWindow, True)
 
 
     End Sub
@@ -571,7 +572,7 @@ Partial Public Class frmDrawLadder
             PlaceBlock(ovBlock, ptlCell)
         End If
         omLadderData.GetCellUnderCursor(ptlCell)
-        ShowConfigureWindow()
+        ContextHandler(picDrawLadder, New EventArgs)
     End Sub
 
     Private WithEvents tmrScan As New Timer
@@ -629,7 +630,8 @@ Partial Public Class frmDrawLadder
     End Sub
 
     ''' <summary>
-    ''' PageUp and PageDown move the visible rows by a page.
+    ''' PageUp and PageDown move the visible rows by a page; F2 opens the properties of the
+    ''' selected cell and F4 the property window.
     ''' </summary>
     Private Sub frmDrawLadder_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
@@ -637,6 +639,10 @@ Partial Public Class frmDrawLadder
                 PageUpFunctionality()
             Case Keys.PageDown
                 PageDownFunctionality()
+            Case Keys.F2
+                ctxtmnuProperties_Click(Me, e)
+            Case Keys.F4
+                Show_Property_Window()
             Case Else
                 Exit Sub
         End Select
@@ -647,9 +653,31 @@ Partial Public Class frmDrawLadder
     ''' <summary>
     ''' Makes the cell under the cursor the current cell and sets the context menu for it.
     ''' </summary>
-    Private Sub ContextHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ContextHandler(ByVal sender As Object, ByVal e As EventArgs) Handles ctxtMnu.Opening
         omLadderData.GetCellObj(omLadderData.ptmGridCursor)
-        ShowConfigureWindow()
+        If TypeOf omLadderData.omContact Is clsCoilPin Then
+            frmPropertyWindow.pgProperties.SelectedObject = CType(omLadderData.omContact, clsCoilPin).SfbCoil
+        ElseIf TypeOf omLadderData.omContact Is clsBlankSpace Then
+            frmPropertyWindow.pgProperties.SelectedObject = Nothing
+        Else
+            frmPropertyWindow.pgProperties.SelectedObject = omLadderData.omContact
+        End If
+        ctxtmnuProperties.Enabled = False
+        ctxtmnuToggleContact.Enabled = False
+        mnuEditToggleContact.Enabled = False
+        If Not TypeOf omLadderData.omContact Is clsBlankSpace Then ShowConfigureWindow()
+    End Sub
+
+    ''' <summary>
+    ''' Properties (context menu, F2): the property window with the selected cell's block.
+    ''' </summary>
+    Private Sub ctxtmnuProperties_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctxtmnuProperties.Click
+        ContextHandler(picDrawLadder, New EventArgs)
+        frmMain.ShowToolWindow(frmPropertyWindow, True)
+    End Sub
+
+    Private Sub mnuViewPropertyWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewPropertyWindow.Click
+        frmMain.ShowToolWindow(frmPropertyWindow, Not frmPropertyWindow.Visible)
     End Sub
     ''' <summary>
     ''' Sets, changes or removes the ladder's password: the current password must be given, and

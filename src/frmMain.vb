@@ -9,7 +9,8 @@
 Public Class frmMain
 
     ''' <summary>
-    ''' The start: an editor with an empty ladder, and the tools window with the block library.
+    ''' The start: an editor with an empty ladder, the tools window with the block library, the
+    ''' information window and the property window.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         OpenEditor()
@@ -21,9 +22,30 @@ Public Class frmMain
         ovProjectPanel.Show()
         frmSfbToolsWindow.treSfbProjectTreeView.ExpandAll()
         frmSfbToolsWindow.treSfbProjectTreeView.Nodes(0).EnsureVisible()
-        frmInfoWindow.MdiParent = Me
-        frmInfoWindow.Show()
+        ShowToolWindow(frmInfoWindow, True)
         frmInfoWindow.Location = New Point(frmSfbToolsWindow.Width, ActiveChild().Bottom)
+        ShowToolWindow(frmPropertyWindow, True)
+        frmPropertyWindow.Location = New Point(ActiveChild().Right, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides a tool window (property or information window); its View menu item's check
+    ''' follows.
+    ''' </summary>
+    Public Sub ShowToolWindow(ByVal frmvWindow As Form, ByVal blnvShow As Boolean)
+        frmvWindow.MdiParent = Me
+        frmvWindow.Visible = blnvShow
+        If frmvWindow Is frmPropertyWindow Then
+            mnuViewPropertyWindow.Checked = blnvShow
+            If ActiveChild() IsNot Nothing Then ActiveChild().mnuViewPropertyWindow.Checked = blnvShow
+        Else
+            mnuViewInfoWindow.Checked = blnvShow
+            If ActiveChild() IsNot Nothing Then ActiveChild().mnuViewInfoWindow.Checked = blnvShow
+        End If
+    End Sub
+
+    Private Sub mnuViewPropertyWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewPropertyWindow.Click
+        ShowToolWindow(frmPropertyWindow, Not frmPropertyWindow.Visible)
     End Sub
 
     ''' <summary>

@@ -1,0 +1,33 @@
+''' <summary>
+''' The property window: a PropertyGrid showing the block of the selected cell through its
+''' GlobalizedPropertyDescriptors. An edit goes through the block's own setter, marks the ladder
+''' changed and redraws it.
+''' </summary>
+Public Class frmPropertyWindow
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pgProperties As New System.Windows.Forms.PropertyGrid
+
+    Public Sub New()
+        pgProperties.Dock = DockStyle.Fill
+        Controls.Add(pgProperties)
+        Text = ResrcF.GetString("Property Window")
+        ClientSize = New Size(240, 320)
+    End Sub
+
+    Private Sub pgProperties_PropertyValueChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles pgProperties.PropertyValueChanged
+        ActiveChild().MyApp.SaveUndoRedoFlag = True
+        frmMain.UpdateSavebtn()
+        ActiveChild().picDrawLadder.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Closing only hides the window, so View > Property Window shows it again.
+    ''' </summary>
+    Private Sub frmPropertyWindow_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            frmMain.ShowToolWindow(Me, False)
+        End If
+    End Sub
+End Class
