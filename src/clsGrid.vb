@@ -11,7 +11,7 @@ Public Class clsGrid
 
     Public Const CELL_WIDTH As Integer = 95
     Public Const CELL_HEIGHT As Integer = 60
-    Public Const NUM_OF_COLUMNS As Integer = 10
+    Public Const NUM_OF_COLUMNS As Integer = 7
     Private Const NUM_OF_ROWS As Integer = 30
     Private Const NUM_OF_ANALOG_REGS As Integer = 4
 

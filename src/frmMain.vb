@@ -23,9 +23,14 @@ Public Class frmMain
         frmSfbToolsWindow.treSfbProjectTreeView.ExpandAll()
         frmSfbToolsWindow.treSfbProjectTreeView.Nodes(0).EnsureVisible()
         ShowToolWindow(frmInfoWindow, True)
-        frmInfoWindow.Location = New Point(frmSfbToolsWindow.Width, ActiveChild().Bottom)
         ShowToolWindow(frmPropertyWindow, True)
-        frmPropertyWindow.Location = New Point(ActiveChild().Right, 0)
+        ' The tools window at the left, the property window at the right, the editor between
+        ' them over the information window.
+        Dim szlClient As Size = Controls.OfType(Of MdiClient)().First().ClientSize
+        frmSfbToolsWindow.SetBounds(0, 0, frmSfbToolsWindow.Width, szlClient.Height)
+        frmPropertyWindow.SetBounds(szlClient.Width - frmPropertyWindow.Width, 0, frmPropertyWindow.Width, szlClient.Height)
+        ActiveChild().SetBounds(frmSfbToolsWindow.Width, 0, frmPropertyWindow.Left - frmSfbToolsWindow.Width, szlClient.Height - frmInfoWindow.Height)
+        frmInfoWindow.SetBounds(frmSfbToolsWindow.Width, ActiveChild().Bottom, ActiveChild().Width, frmInfoWindow.Height)
     End Sub
 
     ''' <summary>
