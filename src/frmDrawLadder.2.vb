@@ -630,6 +630,59 @@ Partial Public Class frmDrawLadder
     End Sub
 
     ''' <summary>
+    ''' Tools > Compile: each cell's CheckForErrors posts its errors in the information window;
+    ''' AssignVarAddr gives the blocks their addresses; with no error, the lpData of the cells of
+    ''' every rung in order make the program image, whose size an information entry gives. An image
+    ''' over the flash size ends in FlashMemoryOverFlowException's message. Returns the image, or
+    ''' Nothing when there is none.
+    ''' </summary>
+    Public Function Compile() As ListByteCommands Handles mnuToolsCompile.Click
+        clsCell.omGrid = omLadderData
+        frmInfoWindow.ClearEntries()
+        Dim lmBlocks As List(Of clsCoil) = omLadderData.GetBlocks()
+        For ilRow As Integer = 0 To omLadderData.almContact.Count - 1
+            For ilCol As Integer = 0 To clsGrid.NUM_OF_COLUMNS - 1
+                Dim ovCell As clsCell = omLadderData(New Point(ilCol, ilRow))
+                If TypeOf ovCell Is clsCoilPin AndAlso ovCell.uspIndex = 0 Then ovCell = CType(ovCell, clsCoilPin).SfbCoil
+                If TypeOf ovCell Is clsCoil Then CType(ovCell, clsCoil).CheckForErrors(New Point(ilCol, ilRow))
+            Next
+        Next
+        Dim usAddr As UShort = 0
+        For Each ovBlock As clsCoil In lmBlocks
+            ovBlock.Init()
+        Next
+        For btValType As Byte = 0 To 2
+            For Each ovBlock As clsCoil In lmBlocks
+                ovBlock.AssignVarAddr(usAddr, btValType)
+            Next
+        Next
+        If frmInfoWindow.lmEntries.Count > 0 Then Return Nothing
+
+        Dim lbImage As New ListByteCommands
+        Try
+            For Each almRow As ArrayList In omLadderData.almContact
+                If almRow.ToArray().All(Function(ovCell) TypeOf ovCell Is clsBlankSpace) Then Continue For
+                For Each ovCell As clsCell In almRow
+                    If TypeOf ovCell Is clsCoilPin Then
+                        If ovCell.uspIndex <> 0 Then Continue For
+                        ovCell = CType(ovCell, clsCoilPin).SfbCoil
+                    End If
+                    For Each btSetVal As Byte In New Byte() {0, 1}
+                        ovCell.ClearlpData()
+                        lbImage.AddRange(ovCell.lpData(btSetVal))
+                    Next
+                Next
+            Next
+        Catch ex As FlashMemoryOverFlowException
+            frmInfoWindow.AddEntry(New clsErrorOrWarning(clsErrorOrWarning.enmCategory.ERRORS, 0, ex.Message, 0, 0))
+            Return Nothing
+        End Try
+        frmInfoWindow.AddEntry(New clsErrorOrWarning(clsErrorOrWarning.enmCategory.INFORMATION, 0, _
+            String.Format(ResrcF.GetString("msgProgramSize"), lbImage.Count), 0, 0))
+        Return lbImage
+    End Function
+
+    ''' <summary>
     ''' PageUp and PageDown move the visible rows by a page; F2 opens the properties of the
     ''' selected cell and F4 the property window.
     ''' </summary>
@@ -678,6 +731,10 @@ Partial Public Class frmDrawLadder
 
     Private Sub mnuViewPropertyWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewPropertyWindow.Click
         frmMain.ShowToolWindow(frmPropertyWindow, Not frmPropertyWindow.Visible)
+    End Sub
+
+    Private Sub mnuViewInfoWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewInfoWindow.Click
+        frmMain.ShowToolWindow(frmInfoWindow, Not frmInfoWindow.Visible)
     End Sub
     ''' <summary>
     ''' Sets, changes or removes the ladder's password: the current password must be given, and

@@ -27,6 +27,7 @@ Public Class frmInfoWindow
         ClientSize = New Size(560, 140)
     End Sub
 
+
     ''' <summary>
     ''' Adds an entry to the list.
     ''' </summary>

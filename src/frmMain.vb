@@ -24,6 +24,8 @@ Public Class frmMain
         frmSfbToolsWindow.treSfbProjectTreeView.Nodes(0).EnsureVisible()
         ShowToolWindow(frmInfoWindow, True)
         ShowToolWindow(frmPropertyWindow, True)
+        AddHandler frmInfoWindow.FormClosing, AddressOf ToolWindow_FormClosing
+        AddHandler frmPropertyWindow.FormClosing, AddressOf ToolWindow_FormClosing
         ' The tools window at the left, the property window at the right, the editor between
         ' them over the information window.
         Dim szlClient As Size = Controls.OfType(Of MdiClient)().First().ClientSize
@@ -46,6 +48,16 @@ Public Class frmMain
         Else
             mnuViewInfoWindow.Checked = blnvShow
             If ActiveChild() IsNot Nothing Then ActiveChild().mnuViewInfoWindow.Checked = blnvShow
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Closing a tool window only hides it, so its View menu item shows it again.
+    ''' </summary>
+    Private Sub ToolWindow_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            ShowToolWindow(CType(sender, Form), False)
         End If
     End Sub
 
@@ -89,6 +101,14 @@ Public Class frmMain
 
     Private Sub tlbStopScanbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbStopScanbtn.Click
         ActiveChild().StopScan()
+    End Sub
+
+    Private Sub tlbCompilebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbCompilebtn.Click
+        ActiveChild().Compile()
+    End Sub
+
+    Private Sub mnuViewInfoWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewInfoWindow.Click
+        ShowToolWindow(frmInfoWindow, Not frmInfoWindow.Visible)
     End Sub
 
     ''' <summary>

@@ -20,14 +20,4 @@ Public Class frmPropertyWindow
         frmMain.UpdateSavebtn()
         ActiveChild().picDrawLadder.Invalidate()
     End Sub
-
-    ''' <summary>
-    ''' Closing only hides the window, so View > Property Window shows it again.
-    ''' </summary>
-    Private Sub frmPropertyWindow_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            frmMain.ShowToolWindow(Me, False)
-        End If
-    End Sub
 End Class
