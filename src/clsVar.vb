@@ -84,7 +84,11 @@
         If lvWatchColl IsNot Nothing AndAlso Not lvWatchColl.Contains(Me) Then lvWatchColl.Add(Me)
     End Sub
 
+    ''' <summary>
+    ''' The name, or the value of a variable with none.
+    ''' </summary>
     Public Overrides Function ToString() As String
+        If strmName = "" Then Return CStr(sdmVal)
         Return strmName
     End Function
 

@@ -389,7 +389,7 @@ Partial Public Class frmDrawLadder
     End Sub
 
     
-    Private Sub mnuToolsRetainSFBSetValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuToolsRetainSFBSetValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolsRetainSFBSetValue.Click
         ' Takes the menu's checked state as it stands when the click handler runs.
         blnmSFBRetainValue = Me.mnuToolsRetainSFBSetValue.Checked
         ' Marks the document as changed before UpdateSavebtn, so the save button reflects the new
@@ -681,6 +681,110 @@ Partial Public Class frmDrawLadder
             String.Format(ResrcF.GetString("msgProgramSize"), lbImage.Count), 0, 0))
         Return lbImage
     End Function
+
+    ''' <summary>
+    ''' The file the ladder was last saved to or opened from, "" for a new ladder.
+    ''' </summary>
+    Public strmFilePath As String = ""
+
+    ''' <summary>
+    ''' Follows the unsaved flag and the history: Save, Undo and Redo, and the ladder drawn anew.
+    ''' </summary>
+    Private Sub MyApp_SaveFlagChanged(ByVal blnvUnsaved As Boolean) Handles MyApp.SaveFlagChanged
+        mnuEditUndo.Enabled = MyApp.CanUndo
+        ctxtmnuUndo.Enabled = MyApp.CanUndo
+        mnuEditRedo.Enabled = MyApp.CanRedo
+        ctxtmnuRedo.Enabled = MyApp.CanRedo
+        frmMain.UpdateSavebtn()
+        UpdateScrollBars()
+        picDrawLadder.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the ladder to a file; it is then saved.
+    ''' </summary>
+    Public Sub SaveFile(ByVal strvPath As String)
+        WriteFile(strvPath, omLadderData, enmFileType.LadderFileType)
+        strmFilePath = strvPath
+        Text = IO.Path.GetFileName(strvPath)
+        MyApp.SaveUndoRedoFlag = False
+    End Sub
+
+    ''' <summary>
+    ''' Reads a ladder from a file into this editor, its history starting with it.
+    ''' </summary>
+    Public Sub LoadFile(ByVal strvPath As String)
+        ReadFile(strvPath, omLadderData, enmFileType.LadderFileType, False)
+        For Each ovBlock As clsCoil In omLadderData.GetBlocks()
+            ovBlock.ReConfigureVariables()
+        Next
+        MyApp = New clsSaveFlag(Me)
+        strmFilePath = strvPath
+        Text = IO.Path.GetFileName(strvPath)
+        mnuPass.Visible = omLadderData.strmPassword <> ""
+        MyApp_SaveFlagChanged(False)
+    End Sub
+
+    ''' <summary>
+    ''' File > Save: to the ladder's file, or Save As for a new ladder. Returns False when the user
+    ''' cancels.
+    ''' </summary>
+    Public Function Save() As Boolean
+        If strmFilePath = "" Then Return SaveAs()
+        SaveFile(strmFilePath)
+        Return True
+    End Function
+
+    Public Function SaveAs() As Boolean
+        If frmMain.dlgFileSave.ShowDialog(frmMain) <> DialogResult.OK Then Return False
+        SaveFile(frmMain.dlgFileSave.FileName)
+        Return True
+    End Function
+
+    Private Sub mnuFileSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileSave.Click
+        Save()
+    End Sub
+
+    Private Sub mnuFileSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileSaveAs.Click
+        SaveAs()
+    End Sub
+
+    Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click
+        frmMain.OpenEditor()
+    End Sub
+
+    Private Sub mnuFileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileOpen.Click
+        frmMain.OpenFile()
+    End Sub
+
+    Private Sub mnuFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileClose.Click
+        Close()
+    End Sub
+
+    Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
+        frmMain.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Closing a ladder with changes not saved asks first whether to save them.
+    ''' </summary>
+    Private Sub frmDrawLadder_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If Not MyApp.SaveUndoRedoFlag Then Exit Sub
+        Select Case MessageBox.Show(Text & ": " & ResrcF.GetString("msgSaveChanges"), "PL-Soft", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+            Case DialogResult.Yes
+                e.Cancel = Not Save()
+            Case DialogResult.Cancel
+                e.Cancel = True
+        End Select
+    End Sub
+
+    Public Sub Undo() Handles mnuEditUndo.Click, ctxtmnuUndo.Click
+        MyApp.Undo()
+    End Sub
+
+    Public Sub Redo() Handles mnuEditRedo.Click, ctxtmnuRedo.Click
+        MyApp.Redo()
+    End Sub
 
     ''' <summary>
     ''' PageUp and PageDown move the visible rows by a page; F2 opens the properties of the

@@ -112,6 +112,25 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' File > Open: a ladder file chosen by the user, in a new editor.
+    ''' </summary>
+    Public Sub OpenFile() Handles mnuFileOpen.Click, tlbOpenbtn.Click
+        If dlgFileOpen.ShowDialog(Me) = DialogResult.OK Then OpenEditor().LoadFile(dlgFileOpen.FileName)
+    End Sub
+
+    Private Sub tlbSavebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbSavebtn.Click
+        ActiveChild().Save()
+    End Sub
+
+    Private Sub tlbUndobtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbUndobtn.Click
+        ActiveChild().Undo()
+    End Sub
+
+    Private Sub tlbRedobtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbRedobtn.Click
+        ActiveChild().Redo()
+    End Sub
+
+    ''' <summary>
     ''' mnuFileExit_Click: File > Exit ends the program.
     ''' </summary>
     Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click

@@ -202,15 +202,20 @@ Public Module mdlGenaralFunctions
 
 #Region "Ladder files"
     ''' <summary>
-    ''' Writes the ladder of the grid (its cells with their settings, and the device's coils they
-    ''' link to) to a file, making its folder first.
+    ''' Writes the ladder of the grid to a file, making its folder first: its cells with their
+    ''' settings, the device's coils they link to, its password, and each block's lpData.
     ''' </summary>
     Public Sub WriteFile(ByVal strvPath As String, ByVal ovGrid As clsGrid, ByVal btvFileType As Byte)
         strvPath = strvPath.Replace("\"c, Path.DirectorySeparatorChar)
         Directory.CreateDirectory(Path.GetDirectoryName(strvPath))
+        Dim lmBlockData As New List(Of Byte())
+        For Each ovBlock As clsCoil In ovGrid.GetBlocks()
+            ovBlock.ClearlpData()
+            lmBlockData.Add(ovBlock.lpData(0).ToArray())
+        Next
         Using fsFile As New FileStream(strvPath, FileMode.Create)
             Dim bfWriter As New BinaryFormatter
-            bfWriter.Serialize(fsFile, New Object() {ovGrid.almContact, ovGrid.omCoilColl})
+            bfWriter.Serialize(fsFile, New Object() {ovGrid.almContact, ovGrid.omCoilColl, ovGrid.strmPassword, lmBlockData})
         End Using
     End Sub
 
@@ -218,14 +223,30 @@ Public Module mdlGenaralFunctions
     ''' Reads a ladder written by WriteFile into the grid given.
     ''' </summary>
     Public Sub ReadFile(ByVal strvPath As String, ByRef orGrid As clsGrid, ByVal btvFileType As Byte, ByVal blnvFlag As Boolean)
+        Dim lmBlockData As List(Of Byte())
         strvPath = strvPath.Replace("\"c, Path.DirectorySeparatorChar)
         Using fsFile As New FileStream(strvPath, FileMode.Open)
             Dim bfReader As New BinaryFormatter
             Dim objlData() As Object = CType(bfReader.Deserialize(fsFile), Object())
             orGrid.almContact = CType(objlData(0), ArrayList)
             orGrid.omCoilColl = CType(objlData(1), clsCoilCollection)
+            orGrid.strmPassword = CStr(objlData(2))
+            lmBlockData = CType(objlData(3), List(Of Byte()))
         End Using
         clsCell.omGrid = orGrid
+        ' The variables a block keeps out of serialization come back new, and its data through
+        ' its lpData (whose first byte the setters do not read).
+        Dim lmBlocks As List(Of clsCoil) = orGrid.GetBlocks()
+        For ilBlock As Integer = 0 To lmBlocks.Count - 1
+            For Each fiVar As Reflection.FieldInfo In lmBlocks(ilBlock).GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                If fiVar.FieldType Is GetType(clsVar) AndAlso fiVar.GetValue(lmBlocks(ilBlock)) Is Nothing Then fiVar.SetValue(lmBlocks(ilBlock), New clsVar)
+            Next
+            Dim lmData As New List(Of Byte)(lmBlockData(ilBlock))
+            If lmData.Count > 0 Then
+                lmData.RemoveAt(0)
+                lmBlocks(ilBlock).lpData(0) = lmData
+            End If
+        Next
     End Sub
 #End Region
 

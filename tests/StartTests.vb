@@ -13,7 +13,6 @@ Public Class StartTests
         Assert.That(frm.MdiParentMenuBar.Items.Contains(frm.mnuFile), [Is].True)
         Assert.That(frm.StandardToolbar.Items.Contains(frm.tlbSavebtn), [Is].True)
         Assert.That(frm.DebugToolBar.Items.Contains(frm.tlbExeSingleScanbtn), [Is].True)
-        frm.Close()
     End Sub
 
 End Class

@@ -1,0 +1,87 @@
+''' <summary>
+''' J6: save and open; J7: undo and redo; J12: Retain SFB Set Value.
+''' </summary>
+<TestFixture(), Apartment(Threading.ApartmentState.STA)>
+Public Class FileTests
+
+    Private frmmEditor As frmDrawLadder
+
+    <SetUp()>
+    Public Sub NewEditor()
+        Main.My.MyProject.Forms.frmMain.Show()
+        frmmEditor = Main.My.MyProject.Forms.frmMain.OpenEditor()
+    End Sub
+
+    <TearDown()>
+    Public Sub CloseEditor()
+        frmmEditor.Dispose()
+    End Sub
+
+    <Test()>
+    Public Sub SavedLadderOpensWithTheSameBlocksAndSettings()
+        Dim ovGrid As clsGrid = frmmEditor.omLadderData
+        frmmEditor.PlaceBlock(New clsInput(ovGrid), New Point(0, 0))
+        Dim ovCounter As New clsCounterUpDown(ovGrid)
+        frmmEditor.PlaceBlock(ovCounter, New Point(0, 0))
+        ovCounter.UpThreshold = 7
+        frmmEditor.PlaceBlock(New clsContact(ovGrid, clsContact.enmContactType.NC), New Point(1, 1))
+        Dim ovModulus As New clsArithmeticMod(ovGrid)
+        frmmEditor.PlaceBlock(ovModulus, New Point(0, 3))
+        Dim ovDivisor As New clsVar(enmAddType.Number, 3)
+        ovDivisor.btmSourceType = enmItemType.C
+        ovModulus.opSrc2Add = ovDivisor
+        Assert.That(frmmEditor.MyApp.SaveUndoRedoFlag And Main.My.MyProject.Forms.frmMain.tlbSavebtn.Enabled, [Is].True)
+
+        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "MainTests", "ladder.lad")
+        frmmEditor.SaveFile(strPath)
+        Assert.That(frmmEditor.MyApp.SaveUndoRedoFlag Or Main.My.MyProject.Forms.frmMain.tlbSavebtn.Enabled, [Is].False)
+
+        Dim frmOpened As frmDrawLadder = Main.My.MyProject.Forms.frmMain.OpenEditor()
+        frmOpened.LoadFile(strPath)
+        Dim ovOpened As clsGrid = frmOpened.omLadderData
+        Assert.That(frmOpened.Text, [Is].EqualTo("ladder.lad"))
+        For ilRow As Integer = 0 To ovGrid.almContact.Count - 1
+            For ilCol As Integer = 0 To clsGrid.NUM_OF_COLUMNS - 1
+                Assert.That(ovOpened(New Point(ilCol, ilRow)).GetType(), [Is].EqualTo(ovGrid(New Point(ilCol, ilRow)).GetType()))
+            Next
+        Next
+        Dim ovOpenedCounter As clsCounterUpDown = CType(ovOpened.GetBlocks().Find(Function(ovBlock) TypeOf ovBlock Is clsCounterUpDown), clsCounterUpDown)
+        Assert.That(ovOpenedCounter.UpThreshold, [Is].EqualTo(7))
+        Assert.That(CType(ovOpened(New Point(1, 1)), clsContact).opSfbType, [Is].SameAs(ovOpenedCounter))
+        Dim ovOpenedModulus As clsArithmeticMod = CType(ovOpened.GetBlocks().Find(Function(ovBlock) TypeOf ovBlock Is clsArithmeticMod), clsArithmeticMod)
+        Assert.That(ovOpenedModulus.opSrc2Add.sdmVal, [Is].EqualTo(3))
+        frmOpened.Dispose()
+    End Sub
+
+    Private Function BlockAt(ByVal ilvRow As Integer) As clsCell
+        Return frmmEditor.omLadderData(New Point(0, ilvRow))
+    End Function
+
+    <Test()>
+    Public Sub UndoAndRedoBringTheEarlierAndLaterLaddersBack()
+        frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 0))
+        frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 1))
+        frmmEditor.Undo()
+        Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsInput)))
+        Assert.That(BlockAt(1), [Is].InstanceOf(GetType(clsBlankSpace)))
+        frmmEditor.Undo()
+        Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsBlankSpace)))
+        Assert.That(frmmEditor.MyApp.CanUndo, [Is].False)
+        frmmEditor.Redo()
+        Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsInput)))
+        Assert.That(BlockAt(1), [Is].InstanceOf(GetType(clsBlankSpace)))
+        Assert.That(frmmEditor.MyApp.CanRedo, [Is].True)
+        frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 2))
+        Assert.That(frmmEditor.MyApp.CanRedo, [Is].False)
+    End Sub
+
+    <Test()>
+    Public Sub RetainOptionFollowsTheMenuAndMarksTheLadderUnsaved()
+        frmmEditor.mnuToolsRetainSFBSetValue.PerformClick()
+        Assert.That(blnmSFBRetainValue, [Is].True)
+        Assert.That(frmmEditor.MyApp.SaveUndoRedoFlag, [Is].True)
+        frmmEditor.mnuToolsRetainSFBSetValue.PerformClick()
+        Assert.That(blnmSFBRetainValue, [Is].False)
+    End Sub
+
+End Class
