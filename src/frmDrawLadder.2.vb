@@ -92,7 +92,7 @@ Partial Public Class frmDrawLadder
     ''' </remarks>
     '''*********************************************************************************************************************
 
-    Private Sub picDrawLadder_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub picDrawLadder_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles picDrawLadder.HelpRequested, Me.HelpRequested
         Dim strID As String
 
         ' While help is disabled on the main form, no help is shown at all, including help for
@@ -343,7 +343,7 @@ Partial Public Class frmDrawLadder
 
     End Sub
 
-    Private Sub ctxtmnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ctxtmnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctxtmnuHelp.Click
 
         Dim c As System.Drawing.Point
         c.X = 0
@@ -365,7 +365,7 @@ Partial Public Class frmDrawLadder
     ''' <param name="e"></param>
     ''' 
     '''**********************************************************************************************************************
-    Private Sub mnuToolsPasswordSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuToolsPasswordSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolsPasswordSettings.Click
         ' The dialog is modal and owned by frmMain. Any exception is shown to the user instead of
         ' leaving the handler.
         Try
@@ -763,6 +763,10 @@ Partial Public Class frmDrawLadder
 
     Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
         frmMain.Close()
+    End Sub
+
+    Private Sub mnuHelpContent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpContent.Click
+        frmMain.ShowHelpContent()
     End Sub
 
     ''' <summary>

@@ -9,10 +9,11 @@
 Public Class frmMain
 
     ''' <summary>
-    ''' The start: an editor with an empty ladder, the tools window with the block library, the
-    ''' information window and the property window.
+    ''' The start: the help file beside the program, an editor with an empty ladder, the tools
+    ''' window with the block library, the information window and the property window.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        hlpHelp.HelpNamespace = IO.Path.Combine(Application.StartupPath, My.Application.Info.AssemblyName & ".chm")
         OpenEditor()
         frmSfbToolsWindow.MdiParent = Me
         frmSfbToolsWindow.Show()
@@ -128,6 +129,13 @@ Public Class frmMain
 
     Private Sub tlbRedobtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbRedobtn.Click
         ActiveChild().Redo()
+    End Sub
+
+    ''' <summary>
+    ''' Help > Content: the program's help file, through Windows' HTML Help.
+    ''' </summary>
+    Public Sub ShowHelpContent() Handles mnuHelpContent.Click, tlbHelpbtn.Click
+        Help.ShowHelp(Me, hlpHelp.HelpNamespace)
     End Sub
 
     ''' <summary>

@@ -273,8 +273,13 @@ Public Module mdlGenaralFunctions
         Return ""
     End Function
 
+    ''' <summary>
+    ''' The editor's menu items stand in frmMain's menu bar while the editor is merged into it.
+    ''' </summary>
     Public Function Check_IsMenuSelected() As String
-        Return SelectedItemTag(ActiveChild().MdiChildMenuBar.Items)
+        Dim strID As String = SelectedItemTag(ActiveChild().MdiChildMenuBar.Items)
+        If strID = "" Then strID = SelectedItemTag(frmMain.MdiParentMenuBar.Items)
+        Return strID
     End Function
 
     Public Function Check_IsToolStripSelected(ByVal tsvStrip As ToolStrip) As String
