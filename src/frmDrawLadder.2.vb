@@ -292,7 +292,7 @@ Partial Public Class frmDrawLadder
     ''' This method is copied from frmmain.vb.
     ''' </remarks>
     '''**********************************************************************************************************************
-    Private Sub mnuToolUpdateFirware_Click(ByVal sender  As System.Object, ByVal e  As System.EventArgs	) 
+    Private Sub mnuToolUpdateFirware_Click(ByVal sender  As System.Object, ByVal e  As System.EventArgs	) Handles mnuToolUpdateFirware.Click
         Call mnuToolUpdateFirwareClick()
     End Sub	 'mnuToolUpdateFirware_Click
 
@@ -376,15 +376,15 @@ Partial Public Class frmDrawLadder
         End Try
     End Sub
 
-    Private Sub mnuDbgScanTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDbgScanTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDbgScanTime.Click
         Call mnuDebugScanTimeClick()
     End Sub
 
-    Private Sub mnuDbgDeviceInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDbgDeviceInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDbgDeviceInfo.Click
         Call mnuDebugDeviceInfoClick()
     End Sub
 
-    Private Sub mnuDbgResetScantime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDbgResetScantime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDbgResetScantime.Click
         Call mnuDebugResetScanTimeClick()
     End Sub
 

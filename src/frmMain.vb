@@ -138,6 +138,22 @@ Public Class frmMain
         Help.ShowHelp(Me, hlpHelp.HelpNamespace)
     End Sub
 
+    Private Sub tlbScanTime_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbScanTime.ButtonClick, mnuDbgScanTime.Click
+        mnuDebugScanTimeClick()
+    End Sub
+
+    Private Sub tlbResetScanTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbResetScanTime.Click, mnuDbgResetScantime.Click
+        mnuDebugResetScanTimeClick()
+    End Sub
+
+    Private Sub tlbDeviceInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbDeviceInfo.Click, mnuDbgDeviceInfo.Click
+        mnuDebugDeviceInfoClick()
+    End Sub
+
+    Private Sub mnuToolUpdateFirware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolUpdateFirware.Click
+        mnuToolUpdateFirwareClick()
+    End Sub
+
     ''' <summary>
     ''' mnuFileExit_Click: File > Exit ends the program.
     ''' </summary>

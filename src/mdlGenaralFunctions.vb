@@ -292,16 +292,65 @@ Public Module mdlGenaralFunctions
 #End Region
 
 #Region "Device commands"
+    ''' <summary>
+    ''' Runs a device command and posts its answer, or the message it failed with, in the
+    ''' information window.
+    ''' </summary>
+    Private Sub PostDeviceAnswer(ByVal fnvCommand As Func(Of String()))
+        frmInfoWindow.ClearEntries()
+        Try
+            For Each strLine As String In fnvCommand()
+                frmInfoWindow.AddEntry(New clsErrorOrWarning(clsErrorOrWarning.enmCategory.INFORMATION, 0, strLine, 0, 0))
+            Next
+        Catch ex As Exception
+            frmInfoWindow.AddEntry(New clsErrorOrWarning(clsErrorOrWarning.enmCategory.ERRORS, 0, ex.Message, 0, 0))
+        End Try
+        frmMain.ShowToolWindow(frmInfoWindow, True)
+    End Sub
+
+    ''' <summary>
+    ''' Debug > Scan Time: the device's scan time, in ms.
+    ''' </summary>
     Public Sub mnuDebugScanTimeClick()
+        PostDeviceAnswer(Function() New String() {String.Format(ResrcF.GetString("msgScanTime"), New clsPlcLink().ReadScanTime() / 10)})
     End Sub
 
     Public Sub mnuDebugResetScanTimeClick()
+        PostDeviceAnswer(Function()
+                             Call New clsPlcLink().ResetScanTime()
+                             Return New String() {ResrcF.GetString("msgScanTimeReset")}
+                         End Function)
     End Sub
 
+    ''' <summary>
+    ''' Debug > Device Info: the fields of the device's information, one line each.
+    ''' </summary>
     Public Sub mnuDebugDeviceInfoClick()
+        PostDeviceAnswer(Function()
+                             Dim ovInfo As clsDeviceInfo = New clsPlcLink().ReadDeviceInfo()
+                             Dim objlValues() As Object = {ovInfo.btpSlaveID, ovInfo.uspModuleID, ovInfo.btpBootRunCompatibility, ovInfo.uspBootCodeRevision, _
+                                 ovInfo.btpBaseBootExtnBootCompatibility, ovInfo.uspRunCodeRevision, ovInfo.btpBaseRunExtnRunCompatibility, ovInfo.uspLadderCompatibility}
+                             Dim strlKeys() As String = {"Slave ID", "Module ID", "Boot Run Compatibility", "Boot Code Revision", _
+                                 "Base Boot Extension Boot Compatibility", "Run Code Revision", "Base Run Extension Run Compatibility", "Ladder Compatibility"}
+                             Return strlKeys.Select(Function(strKey, ilField) ResrcF.GetString(strKey) & ": " & CStr(objlValues(ilField))).ToArray()
+                         End Function)
     End Sub
 
+    ''' <summary>
+    ''' Tools > Transfer > Update Firmware: a firmware file chosen by the user, sent to the device.
+    ''' </summary>
     Public Sub mnuToolUpdateFirwareClick()
+        If frmMain.dlgFileOpen.ShowDialog(frmMain) = DialogResult.OK Then UpdateFirmware(frmMain.dlgFileOpen.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Sends a firmware file to the device, its progress in the status bar.
+    ''' </summary>
+    Public Sub UpdateFirmware(ByVal strvPath As String)
+        PostDeviceAnswer(Function()
+                             Call New clsPlcLink().SendFirmware(strvPath, frmMain.staMenuTransferPrg)
+                             Return New String() {String.Format(ResrcF.GetString("msgFirmwareSent"), New IO.FileInfo(strvPath).Length)}
+                         End Function)
     End Sub
 #End Region
 End Module

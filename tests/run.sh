@@ -5,4 +5,4 @@ cd "$(dirname "$0")/.."
 dotnet build tests/MainTests.vbproj -nologo -v q
 export MONO_IOMAP=all
 timeout 1800 xvfb-run -a mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.16.3/tools/nunit3-console.exe" \
-  tests/bin/Debug/net48/MainTests.dll --noresult
+  tests/bin/Debug/net48/MainTests.dll --noresult --inprocess

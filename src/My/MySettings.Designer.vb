@@ -64,6 +64,28 @@ Namespace My
                 Me("NumOfOutputs") = value
             End Set
         End Property
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("COM1")> _
+        Public Property ComPort() As String
+            Get
+                Return CType(Me("ComPort"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("ComPort") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("9600")> _
+        Public Property BaudRate() As Integer
+            Get
+                Return CType(Me("BaudRate"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("BaudRate") = value
+            End Set
+        End Property
+
     End Class
 End Namespace
 
