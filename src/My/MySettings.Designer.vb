@@ -64,7 +64,7 @@ Namespace My
                 Me("NumOfOutputs") = value
             End Set
         End Property
-        <Global.System.Configuration.UserScopedSettingAttribute(), _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("COM1")> _
         Public Property ComPort() As String
             Get
