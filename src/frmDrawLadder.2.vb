@@ -536,6 +536,7 @@ Partial Public Class frmDrawLadder
     ''' rectangle.
     ''' </summary>
     Private Sub picDrawLadder_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles picDrawLadder.MouseMove
+        ptmMousePointer = e.Location
         If omLadderData.IsCursorInRange(e.Location) Then
             Dim ptlCell As Point = omLadderData.PointToCell(e.Location)
             frmMain.staLadderXYPlotter.Text = "X: " & ptlCell.X & "  Y: " & ptlCell.Y

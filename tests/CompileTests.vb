@@ -1,21 +1,9 @@
 ''' <summary>
 ''' J5: the editor's compile; J13: the register block commands of clsStrFun.
 ''' </summary>
-<TestFixture(), Apartment(Threading.ApartmentState.STA)>
+<TestFixture()>
 Public Class CompileTests
-
-    Private frmmEditor As frmDrawLadder
-
-    <SetUp()>
-    Public Sub NewEditor()
-        Main.My.MyProject.Forms.frmMain.Show()
-        frmmEditor = Main.My.MyProject.Forms.frmMain.OpenEditor()
-    End Sub
-
-    <TearDown()>
-    Public Sub CloseEditor()
-        frmmEditor.Dispose()
-    End Sub
+    Inherits EditorTests
 
     Private Function Entries(ByVal usvCategory As clsErrorOrWarning.enmCategory) As List(Of clsErrorOrWarning)
         Return Main.My.MyProject.Forms.frmInfoWindow.lmEntries.FindAll(Function(ovEntry) ovEntry.usmCategory = usvCategory)

@@ -1,21 +1,9 @@
 ''' <summary>
 ''' J6: save and open; J7: undo and redo; J12: Retain SFB Set Value.
 ''' </summary>
-<TestFixture(), Apartment(Threading.ApartmentState.STA)>
+<TestFixture()>
 Public Class FileTests
-
-    Private frmmEditor As frmDrawLadder
-
-    <SetUp()>
-    Public Sub NewEditor()
-        Main.My.MyProject.Forms.frmMain.Show()
-        frmmEditor = Main.My.MyProject.Forms.frmMain.OpenEditor()
-    End Sub
-
-    <TearDown()>
-    Public Sub CloseEditor()
-        frmmEditor.Dispose()
-    End Sub
+    Inherits EditorTests
 
     <Test()>
     Public Sub SavedLadderOpensWithTheSameBlocksAndSettings()

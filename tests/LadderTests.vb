@@ -7,7 +7,7 @@ Public Class LadderTests
 
     Private Function StartedEditor() As frmDrawLadder
         Main.My.MyProject.Forms.frmMain.Show()
-        Return ActiveChild()
+        Return Main.My.MyProject.Forms.frmMain.OpenEditor()
     End Function
 
     Private Function Place(ByVal frmvEditor As frmDrawLadder, ByVal ilvTag As Integer, ByVal ilvCol As Integer, ByVal ilvRow As Integer) As clsCell

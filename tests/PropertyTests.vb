@@ -37,7 +37,8 @@ Public Class PropertyTests
     <Test()>
     Public Sub EveryTypeConverterOffersItsChoices()
         Main.My.MyProject.Forms.frmMain.Show()
-        Dim frmEditor As frmDrawLadder = ActiveChild()
+        Dim frmEditor As frmDrawLadder = Main.My.MyProject.Forms.frmMain.OpenEditor()
+        Assert.That(ActiveChild(), [Is].SameAs(frmEditor))
         Dim ovCounter As New clsCounterUpDown(frmEditor.omLadderData)
         frmEditor.PlaceBlock(ovCounter, New Point(0, 20))
         Dim lmConverters As New List(Of StringConverter) From {
