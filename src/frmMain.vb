@@ -3,7 +3,7 @@
 ''' 
 ''' <summary>
 ''' The MDI parent window of the program: its menu bar, toolbars and status bar, the ladder
-''' editors, the tools window and the information window.
+''' editors, the tools window, the information window and the property window.
 ''' </summary>
 '''**********************************************************************************************************************
 Public Class frmMain
@@ -17,7 +17,6 @@ Public Class frmMain
         OpenEditor()
         frmSfbToolsWindow.MdiParent = Me
         frmSfbToolsWindow.Show()
-        frmSfbToolsWindow.Location = New Point(0, 0)
         Dim ovProjectPanel As New clsProjectPanelView
         ovProjectPanel.ProjectName = ResrcF.GetString("304")
         ovProjectPanel.Show()
@@ -75,7 +74,6 @@ Public Class frmMain
         Dim ovLanguage As New UpdateLanguage
         ovLanguage.LoadResStrings(frmEditor)
         frmEditor.Show()
-        frmEditor.Location = New Point(frmSfbToolsWindow.Width, 0)
         Return frmEditor
     End Function
 
