@@ -74,6 +74,7 @@ Public Class frmMain
         Dim ovLanguage As New UpdateLanguage
         ovLanguage.LoadResStrings(frmEditor)
         frmEditor.Show()
+        frmEditor.Location = New Point(frmSfbToolsWindow.Width, 0)
         Return frmEditor
     End Function
 
