@@ -93,12 +93,14 @@
     End Function
 
     ''' <summary>
-    ''' The result takes the type of a and sets or clears the overflow flag of the grid.
+    ''' The result takes the type of a and sets or clears the overflow flag of the grid; a failed
+    ''' operation (blnvFailed) sets it whatever the value.
     ''' </summary>
-    Private Shared Function Result(ByVal a As clsVar, ByVal slvVal As Long) As clsVar
+    Private Shared Function Result(ByVal a As clsVar, ByVal slvVal As Long, Optional ByVal blnvFailed As Boolean = False) As clsVar
         Dim ovResult As New clsVar(a.usmType, slvVal)
         If clsCell.omGrid IsNot Nothing AndAlso clsCell.omGrid.omCoilColl IsNot Nothing Then
-            clsCell.omGrid.omCoilColl.omOverflowFlg.lmOp(0).blnmOp = Not clsArithmeticAdd.IsValueIsInTheRange(ovResult, clsArithmeticAdd.AssignDataType(CByte(a.usmType)))
+            clsCell.omGrid.omCoilColl.omOverflowFlg.lmOp(0).blnmOp = blnvFailed OrElse _
+                Not clsArithmeticAdd.IsValueIsInTheRange(ovResult, clsArithmeticAdd.AssignDataType(CByte(a.usmType)))
         End If
         Return ovResult
     End Function
@@ -119,11 +121,7 @@
     ''' A zero divisor gives 0 and sets the overflow flag.
     ''' </summary>
     Public Shared Operator Mod(ByVal a As clsVar, ByVal b As clsVar) As clsVar
-        If b.sdmVal = 0 Then
-            Dim ovResult As clsVar = Result(a, 0)
-            If clsCell.omGrid IsNot Nothing AndAlso clsCell.omGrid.omCoilColl IsNot Nothing Then clsCell.omGrid.omCoilColl.omOverflowFlg.lmOp(0).blnmOp = True
-            Return ovResult
-        End If
+        If b.sdmVal = 0 Then Return Result(a, 0, True)
         Return Result(a, a.sdmVal Mod b.sdmVal)
     End Operator
 
