@@ -57,7 +57,11 @@ Public Class clsPlcLink
     Private Shared Sub OpenPort()
         If stmmPort IsNot Nothing AndAlso strmPortName = My.Settings.ComPort Then Exit Sub
         If stmmPort IsNot Nothing Then
-            stmmPort.Dispose()
+            Try
+                stmmPort.Dispose()
+            Catch ex As IO.IOException
+                ' A port that broke still holds the frame it could not send; it is closed all the same.
+            End Try
             stmmPortIn.Dispose()
         End If
         stmmPort = Nothing
@@ -89,20 +93,33 @@ Public Class clsPlcLink
     End Function
 
     ''' <summary>
-    ''' Sends a frame as it is and returns the data of the device's answer.
+    ''' Sends a frame as it is and returns the data of the device's answer to it; an answer to
+    ''' another command, as one that came after its command ran out of time, is passed over. A
+    ''' port that broke since it was opened, as when the device went away, is opened afresh.
     ''' </summary>
     Public Function Exchange(ByVal abtvFrame() As Byte) As List(Of Byte)
         OpenPort()
-        stmmPort.Write(abtvFrame, 0, abtvFrame.Length)
-        stmmPort.Flush()
+        Try
+            stmmPort.Write(abtvFrame, 0, abtvFrame.Length)
+            stmmPort.Flush()
+        Catch ex As IO.IOException
+            strmPortName = Nothing
+            OpenPort()
+            stmmPort.Write(abtvFrame, 0, abtvFrame.Length)
+            stmmPort.Flush()
+        End Try
+        Dim btCommand As Byte
+        Dim abtData() As Byte
         Do
-        Loop Until ReadByte() = STX
-        Dim btCommand As Byte = ReadByte()
-        Dim abtData(ReadByte() - 1) As Byte
-        For ilByte As Integer = 0 To abtData.Length - 1
-            abtData(ilByte) = ReadByte()
-        Next
-        If ReadByte() <> Checksum(btCommand, abtData) Then Throw New IO.InvalidDataException(ResrcF.GetString("errDeviceChecksum"))
+            Do
+            Loop Until ReadByte() = STX
+            btCommand = ReadByte()
+            ReDim abtData(ReadByte() - 1)
+            For ilByte As Integer = 0 To abtData.Length - 1
+                abtData(ilByte) = ReadByte()
+            Next
+            If ReadByte() <> Checksum(btCommand, abtData) Then Throw New IO.InvalidDataException(ResrcF.GetString("errDeviceChecksum"))
+        Loop Until btCommand = abtvFrame(1) Or btCommand = NAK
         If btCommand = NAK Then Throw New IO.InvalidDataException(ResrcF.GetString("errDeviceRefused"))
         Return New List(Of Byte)(abtData)
     End Function

@@ -60,7 +60,7 @@ Public Class clsStrFun
         ElseIf (btmType = 2 Or btmType = 5) Then    'to set Free assignable LValand Hval
 
             ' Splits the value into two 16-bit halves, e.g. 196612 gives HVal 3 and LVal 4.
-            uscHVal = CUShort(CLng(slmVal / 65536) And 65535)   'Find Hval
+            uscHVal = CUShort((slmVal >> 16) And 65535)   'Find Hval
             uscLVal = CUShort((slmVal Mod 65536) And 65535)  'Find LVal
 
             MakeCmd(eCmd.BLOCK_COPY, 65535, 768, usmSize, 0)    'give size

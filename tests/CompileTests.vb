@@ -65,6 +65,11 @@ Public Class CompileTests
         Assert.That(CType(lmCmd(2), Object())(3), [Is].EqualTo(3L), "HVal")
         Assert.That(CType(lmCmd(9), Object())(0), [Is].EqualTo(CUShort(eCmd.JUMP)))
         Assert.That(CType(lmCmd(9), Object())(3), [Is].EqualTo(-6L))
+
+        lmCmd.Clear()
+        Call New clsStrFun(1280UI, 131071L, 8US, 5).BlockSet()
+        Assert.That(CType(lmCmd(1), Object())(3), [Is].EqualTo(65535L), "LVal, the low 16 bits")
+        Assert.That(CType(lmCmd(2), Object())(3), [Is].EqualTo(1L), "HVal, the high 16 bits")
     End Sub
 
     <Test()>

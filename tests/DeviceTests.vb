@@ -20,11 +20,18 @@ Public Class DeviceTests
         Loop
     End Sub
 
+    ''' <summary>
+    ''' The stand-in on the port "plc".
+    ''' </summary>
+    Private Sub StartPlc()
+        Dim strDevice As String = IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "PlcDevice.exe")
+        StartSocat("pty,raw,echo=0,link=" & Port("plc") & " ""EXEC:mono " & strDevice & " " & Port("firmware.bin") & """", Port("plc"))
+    End Sub
+
     <OneTimeSetUp()>
     Public Sub StartDevice()
         IO.Directory.CreateDirectory(strmFolder)
-        Dim strDevice As String = IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "PlcDevice.exe")
-        StartSocat("pty,raw,echo=0,link=" & Port("plc") & " ""EXEC:mono " & strDevice & " " & Port("firmware.bin") & """", Port("plc"))
+        StartPlc()
         StartSocat("pty,raw,echo=0,link=" & Port("silent") & " pty,raw,echo=0,link=" & Port("nothing"), Port("silent"))
     End Sub
 
@@ -62,6 +69,29 @@ Public Class DeviceTests
         Assert.That(Lines(clsErrorOrWarning.enmCategory.ERRORS), [Is].Empty)
         Assert.That(IO.File.ReadAllBytes(Port("firmware.bin")), [Is].EqualTo(abtFirmware))
         Assert.That(Main.My.MyProject.Forms.frmMain.staMenuTransferPrg.Value, [Is].EqualTo(16))
+    End Sub
+
+    <Test()>
+    Public Sub LinkPassesOverALateAnswerAndOpensAfreshForADeviceStartedAgain()
+        Main.My.MySettings.Default.ComPort = Port("silent")
+        mnuDebugScanTimeClick()
+        Using fsDevice As New IO.FileStream(Port("nothing"), IO.FileMode.Open, IO.FileAccess.Write, IO.FileShare.ReadWrite)
+            For Each abtAnswer As Byte() In {clsPlcLink.MakeFrame(clsPlcLink.enmCommand.SCAN_TIME, BitConverter.GetBytes(999US)), _
+                                              clsPlcLink.MakeFrame(clsPlcLink.enmCommand.DEVICE_INFO, New Byte() {1, &H20, 1, 0, 0, 0, 0, 0, 0, 0, 0, 0})}
+                fsDevice.Write(abtAnswer, 0, abtAnswer.Length)
+            Next
+        End Using
+        Assert.That(New clsPlcLink().ReadDeviceInfo().uspModuleID, [Is].EqualTo(288), "the late scan time is passed over")
+
+        Main.My.MySettings.Default.ComPort = Port("plc")
+        mnuDebugScanTimeClick()
+        lmSocat(0).Kill()
+        lmSocat(0).WaitForExit()
+        IO.File.Delete(Port("plc"))
+        StartPlc()
+        mnuDebugScanTimeClick()
+        Assert.That(Lines(clsErrorOrWarning.enmCategory.ERRORS), [Is].Empty)
+        Assert.That(Lines(clsErrorOrWarning.enmCategory.INFORMATION).Single(), Does.StartWith("Scan time: "))
     End Sub
 
     <Test()>
