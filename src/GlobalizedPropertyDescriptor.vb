@@ -73,17 +73,7 @@ Public Class GlobalizedPropertyDescriptor
         omBasePropertyDescriptor.ResetValue(component)
     End Sub
 
-    ''' <summary>
-    ''' A text typed for a variable (a converter that is not exclusive passes it on as text) is
-    ''' taken as a constant of that value.
-    ''' </summary>
     Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
-        If TypeOf value Is String AndAlso PropertyType Is GetType(clsVar) Then
-            Dim ovConstant As New clsVar(enmAddType.Number, CLng(Val(value)))
-            ovConstant.btmSourceType = enmItemType.C
-            ovConstant.Name = CStr(value)
-            value = ovConstant
-        End If
         omBasePropertyDescriptor.SetValue(component, value)
     End Sub
 

@@ -8,16 +8,17 @@ Public Class clsArithmeticAdd
     Private Shared ReadOnly slmMin() As Long = {0, 0, 0, SByte.MinValue, Short.MinValue, Integer.MinValue}
     Private Shared ReadOnly slmMax() As Long = {Byte.MaxValue, UShort.MaxValue, UInteger.MaxValue, SByte.MaxValue, Short.MaxValue, Integer.MaxValue}
     ''' <summary>
-    ''' The code of the first data type; the codes below it are the kinds of constant (enmAddType).
+    ''' The code of the first data type; the kinds of constant (enmAddType) follow the data types,
+    ''' as the blocks' CheckForErrors take a Source 2 of code 6 to 11 for a constant.
     ''' </summary>
-    Private Const FIRST_TYPE_CODE As Byte = 6
+    Private Const FIRST_TYPE_CODE As Byte = 0
 
     ''' <summary>
-    ''' The code of a data type given by name, 0 for a name that is none.
+    ''' The code of a data type given by name, 255 for a name that is none.
     ''' </summary>
     Public Shared Function GetTypeData(ByVal strvValType As String) As Byte
         Dim ilIndex As Integer = Array.IndexOf(strmTypeNames, strvValType)
-        If ilIndex < 0 Then Return 0
+        If ilIndex < 0 Then Return Byte.MaxValue
         Return CByte(FIRST_TYPE_CODE + ilIndex)
     End Function
 

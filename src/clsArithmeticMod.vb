@@ -221,9 +221,9 @@ Public Class clsArithmeticMod
 
     Public Overrides Sub Draw(ByVal ptvPos As Point)
         ' The parameter lines are queued before the base draw, which renders them.
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S1") & " " & opSrc1Add.sdmVal))
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S2") & " " & opSrc2Add.sdmVal))
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("D") & " " & opDstAdd.sdmVal))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S1") & " " & DisplayText(opSrc1Add)))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S2") & " " & DisplayText(opSrc2Add)))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("D") & " " & DisplayText(opDstAdd)))
         MyBase.Draw(ptvPos)
     End Sub
 

@@ -310,9 +310,9 @@ Imports System.ComponentModel
     Public Overrides Sub Draw(ByVal ptvPos As Point)
 
         ' Parameters are queued before the base Draw runs, in the order S1, S2, D.
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S1") & " " & opSrc1Add.sdmVal))
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S2") & " " & opSrc2Add.sdmVal))
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("D") & " " & opDstAdd.sdmVal))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S1") & " " & DisplayText(opSrc1Add)))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S2") & " " & DisplayText(opSrc2Add)))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("D") & " " & DisplayText(opDstAdd)))
         MyBase.Draw(ptvPos)
 
     End Sub

@@ -150,6 +150,15 @@
     End Sub
 
     ''' <summary>
+    ''' What a block shows of an operand: its name (a constant's value) while editing, its value
+    ''' in simulation.
+    ''' </summary>
+    Protected Function DisplayText(ByVal ovVar As clsVar) As String
+        If omGrid.blnRunOrEditMode Then Return CStr(ovVar.sdmVal)
+        Return ovVar.ToString()
+    End Function
+
+    ''' <summary>
     ''' Draws the block as a box with its pins and the values its own Draw put in lmDispParams.
     ''' </summary>
     Public Overrides Sub Draw(ByVal ptvPos As Point)

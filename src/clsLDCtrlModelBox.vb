@@ -45,11 +45,29 @@ Public Class ArithOperDataTypes
 End Class
 
 ''' <summary>
+''' The base of the drop-downs that offer the ladder's variables: a text chosen or typed is the
+''' offered variable of that name, any other text a constant of that value.
+''' </summary>
+Public Class clsLadderVarConverter
+    Inherits StringConverter
+
+    Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As Globalization.CultureInfo, ByVal value As Object) As Object
+        For Each ovVar As clsVar In GetStandardValues(context)
+            If ovVar.Name = CStr(value) Then Return ovVar
+        Next
+        Dim ovConstant As New clsVar(enmAddType.Number, CLng(Val(value)))
+        ovConstant.btmSourceType = enmItemType.C
+        ovConstant.Name = CStr(value)
+        Return ovConstant
+    End Function
+End Class
+
+''' <summary>
 ''' This drop-down offers every coil address, local variable and analog register, and accepts
 ''' only values from that list.
 ''' </summary>
 Public Class clsAddCollComboSrc1
-    Inherits StringConverter
+    Inherits clsLadderVarConverter
 
     '*******************************************************************************
     'Arguments        : context        : ITypeDescriptorContext
@@ -95,7 +113,7 @@ End Class
 ''' not in the list.
 ''' </summary>
 Public Class clsAddCollComboSrc2
-    Inherits StringConverter
+    Inherits clsLadderVarConverter
 
     '*******************************************************************************
     'Arguments        : context        : ITypeDescriptorContext
@@ -139,7 +157,7 @@ End Class
 ''' This drop-down is for destination operands only, so the user must pick from it.
 ''' </summary>
 Public Class clsDestAddTxt
-    Inherits StringConverter
+    Inherits clsLadderVarConverter
 
     '*******************************************************************************
     'Arguments        : context        : ITypeDescriptorContext

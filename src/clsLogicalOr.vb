@@ -311,9 +311,9 @@ Imports System.ComponentModel
     'Function			    :Draws the block in Ladder coil with the Source 1,Source2 and destination
     '**************************************************************************************
     Public Overrides Sub Draw(ByVal ptvPos As System.Drawing.Point)
-        lmDispParams.Add(New clsDispPara(omGrid.omEditBrush, ResrcF.GetString("S1") & " " & opSrc1Add.sdmVal))
-        lmDispParams.Add(New clsDispPara(omGrid.omEditBrush, ResrcF.GetString("S2") & " " & opSrc2Add.sdmVal))
-        lmDispParams.Add(New clsDispPara(omGrid.omEditBrush, ResrcF.GetString("D") & " " & opDstAdd.sdmVal))
+        lmDispParams.Add(New clsDispPara(omGrid.omEditBrush, ResrcF.GetString("S1") & " " & DisplayText(opSrc1Add)))
+        lmDispParams.Add(New clsDispPara(omGrid.omEditBrush, ResrcF.GetString("S2") & " " & DisplayText(opSrc2Add)))
+        lmDispParams.Add(New clsDispPara(omGrid.omEditBrush, ResrcF.GetString("D") & " " & DisplayText(opDstAdd)))
 
         MyBase.Draw(ptvPos)
     End Sub

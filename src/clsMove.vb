@@ -313,8 +313,8 @@ Imports System.ComponentModel
     Public Overrides Sub Draw(ByVal ptvPos As System.Drawing.Point)
 
         'Addes the formatted string to input and the output params.
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S") & " " & CStr(opSrcAdd.sdmVal)))
-        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("D") & " " & CStr(opDstAdd.sdmVal)))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("S") & " " & DisplayText(opSrcAdd)))
+        lmDispParams.Add(New clsDispPara(clsCell.omGrid.omEditBrush, ResrcF.GetString("D") & " " & DisplayText(opDstAdd)))
 
         ' The entries are added before this call, so they are already in lmDispParams when the
         ' base draws.

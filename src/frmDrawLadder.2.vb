@@ -408,6 +408,10 @@ Partial Public Class frmDrawLadder
     '''**********************************************************************************************************************
     Private omSelectTool As clsSelectTool
     Private ptmDragStart As Point
+    ''' <summary>
+    ''' The block placed last that is no contact block.
+    ''' </summary>
+    Private omLastCoil As clsCoil
 
     ''' <summary>
     ''' An editor with an empty ladder, its unsaved flag and its history.
@@ -429,8 +433,9 @@ Partial Public Class frmDrawLadder
 
     ''' <summary>
     ''' Places a block at a grid position. A contact block takes that cell; a contact reads the
-    ''' coil placed last (the overflow flag while none is). A block takes the next index among the
-    ''' blocks of its class, and an input block reads the device input of that index.
+    ''' coil placed last (after Undo or Open, the lowest coil; the overflow flag while there is
+    ''' none). A block takes the next index among the blocks of its class, and an input block
+    ''' reads the device input of that index.
     ''' Any other block takes one row per input pin in the last column, each a clsCoilPin.
     ''' </summary>
     Public Sub PlaceBlock(ByVal ovBlock As clsCell, ByVal ptvPos As Point)
@@ -440,6 +445,7 @@ Partial Public Class frmDrawLadder
             For Each ovPlaced As clsCoil In lmBlocks
                 If Not IsContactBlock(ovPlaced) Then ovCoil = ovPlaced
             Next
+            If lmBlocks.Contains(omLastCoil) Then ovCoil = omLastCoil
             CType(ovBlock, clsContact).opSfbType = ovCoil
             ovBlock.strpName = ovCoil.strpName
             ovBlock.uspIndex = ovCoil.uspIndex
@@ -456,6 +462,7 @@ Partial Public Class frmDrawLadder
             omLadderData(ptvPos) = ovBlock
         Else
             Dim ovCoil As clsCoil = CType(ovBlock, clsCoil)
+            omLastCoil = ovCoil
             If ptvPos.Y + ovCoil.uspNumOfIps > omLadderData.almContact.Count Then
                 omLadderData.AddRows(ptvPos.Y + ovCoil.uspNumOfIps - omLadderData.almContact.Count)
             End If
@@ -569,7 +576,9 @@ Partial Public Class frmDrawLadder
             ovInput.blnpOutput = Not ovInput.blnpOutput
         End If
         If ovBlock IsNot Nothing Then
+            ' The block is placed once: its tree node is chosen again to place another.
             frmSfbToolsWindow.ilmChosenTag = 0
+            frmSfbToolsWindow.treSfbProjectTreeView.SelectedNode = Nothing
             PlaceBlock(ovBlock, ptlCell)
         End If
         omLadderData.GetCellUnderCursor(ptlCell)

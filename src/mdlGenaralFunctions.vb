@@ -49,16 +49,16 @@ Public Module mdlGenaralFunctions
     End Enum
 
     ''' <summary>
-    ''' The kinds of constant an operand's usmType gives; the data types' codes follow them
+    ''' The kinds of constant an operand's usmType gives, after the data types' codes 0 to 5
     ''' (clsArithmeticAdd.GetTypeData).
     ''' </summary>
     Public Enum enmAddType As UShort
-        Number = 0
-        BinaryNumber = 1
-        HexNumber = 2
-        OctalNumber = 3
-        CharNumber = 4
-        FloatingPointNumber = 5
+        Number = 6
+        BinaryNumber = 7
+        HexNumber = 8
+        OctalNumber = 9
+        CharNumber = 10
+        FloatingPointNumber = 11
     End Enum
 
     ''' <summary>

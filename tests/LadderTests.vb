@@ -57,6 +57,25 @@ Public Class LadderTests
     End Sub
 
     <Test()>
+    Public Sub LibraryBlockChosenAgainPlacesAnotherAndAContactReadsTheCoilPlacedLast()
+        Dim frmEditor As frmDrawLadder = StartedEditor()
+        Dim tnContact As TreeNode = Main.My.MyProject.Forms.frmSfbToolsWindow.treSfbProjectTreeView.Nodes(0).Nodes(0).Nodes(0).Nodes(10)
+        For ilRow As Integer = 0 To 1
+            Main.My.MyProject.Forms.frmSfbToolsWindow.treSfbProjectTreeView.SelectedNode = tnContact
+            frmEditor.ClickCell(New Point(5, ilRow * clsGrid.CELL_HEIGHT + 5))
+            Assert.That(frmEditor.omLadderData(New Point(0, ilRow)), [Is].InstanceOf(GetType(clsInput)), "row " & ilRow)
+        Next
+
+        Dim ovLower As New clsOutput(frmEditor.omLadderData, clsOutput.enmOutputType.STATE_CHANGE_COIL)
+        frmEditor.PlaceBlock(ovLower, New Point(0, 8))
+        Dim ovPlacedLast As New clsOutput(frmEditor.omLadderData, clsOutput.enmOutputType.STATE_CHANGE_COIL)
+        frmEditor.PlaceBlock(ovPlacedLast, New Point(0, 7))
+        Dim ovContact As New clsContact(frmEditor.omLadderData, clsContact.enmContactType.NO)
+        frmEditor.PlaceBlock(ovContact, New Point(1, 0))
+        Assert.That(ovContact.opSfbType, [Is].SameAs(ovPlacedLast))
+    End Sub
+
+    <Test()>
     Public Sub EveryBlocksDataReadBackBySetterGivesTheSameBlock()
         Dim ovGrid As New clsGrid
         Dim lmFactories As New List(Of Func(Of clsCoil)) From {

@@ -2,8 +2,9 @@
 ''' J3: a block's properties as the property window gets them, the type converters' choices, and
 ''' the menus ShowConfigureWindow enables.
 ''' </summary>
-<TestFixture(), Apartment(Threading.ApartmentState.STA)>
+<TestFixture()>
 Public Class PropertyTests
+    Inherits EditorTests
 
     Private Function Descriptor(ByVal ovBlock As clsCell, ByVal strvDisplayName As String) As PropertyDescriptor
         For Each pdProperty As PropertyDescriptor In CType(ovBlock, ICustomTypeDescriptor).GetProperties()
@@ -12,9 +13,18 @@ Public Class PropertyTests
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Gives a property a text as the property grid does: through its converter, then its
+    ''' descriptor.
+    ''' </summary>
+    Private Sub SetText(ByVal ovBlock As clsCell, ByVal strvDisplayName As String, ByVal strvText As String)
+        Dim pdProperty As PropertyDescriptor = Descriptor(ovBlock, strvDisplayName)
+        pdProperty.SetValue(ovBlock, pdProperty.Converter.ConvertFrom(strvText))
+    End Sub
+
     <Test()>
     Public Sub BlockSettersKeepOrRefuseEditsThroughTheGridsDescriptors()
-        Dim ovGrid As New clsGrid
+        Dim ovGrid As clsGrid = frmmEditor.omLadderData
         Dim ovCounter As New clsCounterUpDown(ovGrid)
         Dim pdUpThreshold As PropertyDescriptor = Descriptor(ovCounter, "UP Threshold")
         Assert.That(pdUpThreshold, [Is].InstanceOf(GetType(GlobalizedPropertyDescriptor)))
@@ -27,20 +37,55 @@ Public Class PropertyTests
         Dim ovModulus As New clsArithmeticMod(ovGrid)
         Dim pdSource2 As PropertyDescriptor = Descriptor(ovModulus, "Source 2")
         Assert.That(pdSource2.Converter, [Is].InstanceOf(GetType(clsAddCollComboSrc2)))
-        pdSource2.SetValue(ovModulus, "20")
+        SetText(ovModulus, "Source 2", "20")
         Assert.That(ovModulus.opSrc2Add.sdmVal, [Is].EqualTo(20))
         Assert.That(ovModulus.opSrc2Add.btmSourceType, [Is].EqualTo(CByte(enmItemType.C)))
-        pdSource2.SetValue(ovModulus, "300")
+        SetText(ovModulus, "Source 2", "300")
         Assert.That(ovModulus.opSrc2Add.sdmVal, [Is].EqualTo(20), "a BYTE block refuses 300")
     End Sub
 
     <Test()>
+    Public Sub ChosenLadderAddressesAreTheLaddersOwnVariablesAndTypedTextAConstant()
+        Dim ovGrid As clsGrid = frmmEditor.omLadderData
+        Dim ovSub As New clsArithmeticSub(ovGrid)
+        frmmEditor.PlaceBlock(ovSub, New Point(0, 0))
+        SetText(ovSub, "Data Type", "WORD")
+        SetText(ovSub, "Source 1", "AI0")
+        SetText(ovSub, "Source 2", "7")
+        SetText(ovSub, "Destination", "AO1")
+        Assert.That(ovSub.opSrc1Add, [Is].SameAs(ovGrid.almAnaIpRegCollBuff(0)))
+        Assert.That(ovSub.opDstAdd, [Is].SameAs(ovGrid.almAnaOpRegCollBuff(1)))
+        Assert.That(ovSub.opSrc2Add.sdmVal, [Is].EqualTo(7))
+        Assert.That(frmmEditor.Compile(), [Is].Not.Null)
+        Assert.That(Main.My.MyProject.Forms.frmInfoWindow.lmEntries.Single().usmCategory, [Is].EqualTo(CUShort(clsErrorOrWarning.enmCategory.INFORMATION)), "no data type mismatch")
+
+        ' The counter's current count read by a subtraction in the simulation.
+        Dim ovCounter As New clsCounterUpDown(ovGrid)
+        frmmEditor.PlaceBlock(New clsInput(ovGrid), New Point(0, 4))
+        frmmEditor.PlaceBlock(ovCounter, New Point(0, 4))
+        Dim ovCountSub As New clsArithmeticSub(ovGrid)
+        frmmEditor.PlaceBlock(New clsInput(ovGrid), New Point(0, 7))
+        frmmEditor.PlaceBlock(ovCountSub, New Point(0, 7))
+        SetText(ovCountSub, "Data Type", "WORD")
+        SetText(ovCountSub, "Source 1", ovCounter(False) & "." & ResrcF.GetString("Current Count"))
+        SetText(ovCountSub, "Source 2", "1")
+        Dim ovCount As clsCell = CType(ovGrid(New Point(0, 4)), clsInput).opSfbType
+        CType(ovGrid(New Point(0, 7)), clsInput).opSfbType.blnpOutput = True
+        For ilEdge As Integer = 1 To 3
+            ovCount.blnpOutput = True
+            frmmEditor.SingleScan()
+            ovCount.blnpOutput = False
+            frmmEditor.SingleScan()
+        Next
+        frmmEditor.StopScan()
+        Assert.That(ovCountSub.opDstAdd.sdmVal, [Is].EqualTo(2))
+    End Sub
+
+    <Test()>
     Public Sub EveryTypeConverterOffersItsChoices()
-        Main.My.MyProject.Forms.frmMain.Show()
-        Dim frmEditor As frmDrawLadder = Main.My.MyProject.Forms.frmMain.OpenEditor()
-        Assert.That(ActiveChild(), [Is].SameAs(frmEditor))
-        Dim ovCounter As New clsCounterUpDown(frmEditor.omLadderData)
-        frmEditor.PlaceBlock(ovCounter, New Point(0, 20))
+        Assert.That(ActiveChild(), [Is].SameAs(frmmEditor))
+        Dim ovCounter As New clsCounterUpDown(frmmEditor.omLadderData)
+        frmmEditor.PlaceBlock(ovCounter, New Point(0, 20))
         Dim lmConverters As New List(Of StringConverter) From {
             New TimerResolutions, New clsBaudrates, New clsParity, New clsDataBits, New clsStopBits, New clsModbusMode,
             New ClsMbFunctionTypes, New CmpOperSign, New ClsDataTypesCombo, New clsIniContDir, New clsActionOnDone,
