@@ -420,6 +420,7 @@ Partial Public Class frmDrawLadder
         InitializeComponent()
         omLadderData = New clsGrid
         MyApp = New clsSaveFlag(Me)
+        MyApp_SaveFlagChanged(False)
         mnuDbgStopScan.Enabled = False
     End Sub
 
@@ -721,10 +722,11 @@ Partial Public Class frmDrawLadder
     End Sub
 
     ''' <summary>
-    ''' Reads a ladder from a file into this editor, its history starting with it.
+    ''' Shows in this editor the ladder read from a file, its history starting with it.
     ''' </summary>
-    Public Sub LoadFile(ByVal strvPath As String)
-        ReadFile(strvPath, omLadderData, enmFileType.LadderFileType, False)
+    Public Sub LoadFile(ByVal strvPath As String, ByVal ovvGrid As clsGrid)
+        omLadderData = ovvGrid
+        clsCell.omGrid = omLadderData
         For Each ovBlock As clsCoil In omLadderData.GetBlocks()
             ovBlock.ReConfigureVariables()
         Next
@@ -792,17 +794,23 @@ Partial Public Class frmDrawLadder
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Undo and Redo put the ladder of a snapshot in place; the property window then shows its
+    ''' cell under the cursor.
+    ''' </summary>
     Public Sub Undo() Handles mnuEditUndo.Click, ctxtmnuUndo.Click
         MyApp.Undo()
+        ContextHandler(picDrawLadder, New EventArgs)
     End Sub
 
     Public Sub Redo() Handles mnuEditRedo.Click, ctxtmnuRedo.Click
         MyApp.Redo()
+        ContextHandler(picDrawLadder, New EventArgs)
     End Sub
 
     ''' <summary>
     ''' PageUp and PageDown move the visible rows by a page; F2 opens the properties of the
-    ''' selected cell and F4 the property window.
+    ''' selected cell and F4 the property window; Ctrl+Z undoes and Ctrl+Y redoes.
     ''' </summary>
     Private Sub frmDrawLadder_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
@@ -814,6 +822,10 @@ Partial Public Class frmDrawLadder
                 ctxtmnuProperties_Click(Me, e)
             Case Keys.F4
                 Show_Property_Window()
+            Case Keys.Z
+                If e.Control Then Undo()
+            Case Keys.Y
+                If e.Control Then Redo()
             Case Else
                 Exit Sub
         End Select

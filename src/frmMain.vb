@@ -79,11 +79,14 @@ Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Enables Save while the active ladder has changes not saved.
+    ''' Enables Save while the active ladder has changes not saved, and Undo and Redo while its
+    ''' history has a step to take.
     ''' </summary>
-    Public Sub UpdateSavebtn()
+    Public Sub UpdateSavebtn() Handles Me.MdiChildActivate
         Dim frmEditor As frmDrawLadder = ActiveChild()
         tlbSavebtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.MyApp.SaveUndoRedoFlag
+        tlbUndobtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.MyApp.CanUndo
+        tlbRedobtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.MyApp.CanRedo
         If frmEditor IsNot Nothing Then frmEditor.mnuFileSave.Enabled = tlbSavebtn.Enabled
     End Sub
 
@@ -115,8 +118,27 @@ Public Class frmMain
     ''' File > Open: a ladder file chosen by the user, in a new editor.
     ''' </summary>
     Public Sub OpenFile() Handles mnuFileOpen.Click, tlbOpenbtn.Click
-        If dlgFileOpen.ShowDialog(Me) = DialogResult.OK Then OpenEditor().LoadFile(dlgFileOpen.FileName)
+        If dlgFileOpen.ShowDialog(Me) = DialogResult.OK Then OpenFile(dlgFileOpen.FileName)
     End Sub
+
+    ''' <summary>
+    ''' Reads a ladder file, then shows it in a new editor. A file that is no ladder opens none:
+    ''' the information window says why. Returns the editor, or Nothing.
+    ''' </summary>
+    Public Function OpenFile(ByVal strvPath As String) As frmDrawLadder
+        Dim ovGrid As New clsGrid
+        Try
+            ReadFile(strvPath, ovGrid, enmFileType.LadderFileType, False)
+        Catch ex As Exception
+            frmInfoWindow.ClearEntries()
+            frmInfoWindow.AddEntry(New clsErrorOrWarning(clsErrorOrWarning.enmCategory.ERRORS, 0, IO.Path.GetFileName(strvPath) & ": " & ex.Message, 0, 0))
+            ShowToolWindow(frmInfoWindow, True)
+            Return Nothing
+        End Try
+        Dim frmEditor As frmDrawLadder = OpenEditor()
+        frmEditor.LoadFile(strvPath, ovGrid)
+        Return frmEditor
+    End Function
 
     Private Sub tlbSavebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbSavebtn.Click
         ActiveChild().Save()

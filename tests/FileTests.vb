@@ -24,8 +24,7 @@ Public Class FileTests
         frmmEditor.SaveFile(strPath)
         Assert.That(frmmEditor.MyApp.SaveUndoRedoFlag Or Main.My.MyProject.Forms.frmMain.tlbSavebtn.Enabled, [Is].False)
 
-        Dim frmOpened As frmDrawLadder = Main.My.MyProject.Forms.frmMain.OpenEditor()
-        frmOpened.LoadFile(strPath)
+        Dim frmOpened As frmDrawLadder = Main.My.MyProject.Forms.frmMain.OpenFile(strPath)
         Dim ovOpened As clsGrid = frmOpened.omLadderData
         Assert.That(frmOpened.Text, [Is].EqualTo("ladder.lad"))
         For ilRow As Integer = 0 To ovGrid.almContact.Count - 1
@@ -39,23 +38,54 @@ Public Class FileTests
         Dim ovOpenedModulus As clsArithmeticMod = CType(ovOpened.GetBlocks().Find(Function(ovBlock) TypeOf ovBlock Is clsArithmeticMod), clsArithmeticMod)
         Assert.That(ovOpenedModulus.opSrc2Add.sdmVal, [Is].EqualTo(3))
         frmOpened.Dispose()
+
+        Dim strText As String = IO.Path.Combine(IO.Path.GetTempPath(), "MainTests", "notes.txt")
+        IO.File.WriteAllText(strText, "two" & vbLf & "lines" & vbLf)
+        Dim ilEditors As Integer = Main.My.MyProject.Forms.frmMain.MdiChildren.Length
+        Assert.That(Main.My.MyProject.Forms.frmMain.OpenFile(strText), [Is].Null)
+        Assert.That(Main.My.MyProject.Forms.frmMain.MdiChildren.Length, [Is].EqualTo(ilEditors), "no editor added")
+        Assert.That(Main.My.MyProject.Forms.frmInfoWindow.lmEntries.Single().strpDescription, Does.StartWith("notes.txt: "))
+    End Sub
+
+    <Test()>
+    Public Sub SaveUndoAndRedoButtonsFollowTheActiveEditor()
+        Dim frm As frmMain = Main.My.MyProject.Forms.frmMain
+        Assert.That(frm.tlbSavebtn.Enabled Or frm.tlbUndobtn.Enabled Or frm.tlbRedobtn.Enabled Or frmmEditor.mnuFileSave.Enabled Or frmmEditor.mnuEditUndo.Enabled, [Is].False, "a new ladder")
+        frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 0))
+        Dim frmOther As frmDrawLadder = frm.OpenEditor()
+        Assert.That(frm.tlbSavebtn.Enabled Or frm.tlbUndobtn.Enabled Or frmOther.mnuFileSave.Enabled, [Is].False, "the other, unchanged ladder")
+        frmmEditor.Activate()
+        Assert.That(frm.tlbSavebtn.Enabled And frm.tlbUndobtn.Enabled And frmmEditor.mnuFileSave.Enabled And frmmEditor.mnuEditUndo.Enabled, [Is].True, "the changed ladder")
+        frm.tlbUndobtn.PerformClick()
+        Assert.That(frm.tlbUndobtn.Enabled Or Not frm.tlbRedobtn.Enabled, [Is].False)
+        Assert.That(frmmEditor.omLadderData(New Point(0, 0)), [Is].InstanceOf(GetType(clsBlankSpace)))
+        frmOther.Dispose()
     End Sub
 
     Private Function BlockAt(ByVal ilvRow As Integer) As clsCell
         Return frmmEditor.omLadderData(New Point(0, ilvRow))
     End Function
 
+    ''' <summary>
+    ''' A key pressed on the editor, as its KeyDown gets it.
+    ''' </summary>
+    Private Sub PressKey(ByVal kyvKey As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frmmEditor, New Object() {New KeyEventArgs(kyvKey)})
+    End Sub
+
     <Test()>
     Public Sub UndoAndRedoBringTheEarlierAndLaterLaddersBack()
         frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 0))
+        frmmEditor.ClickCell(New Point(5, 5))
         frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 1))
-        frmmEditor.Undo()
+        PressKey(Keys.Control Or Keys.Z)
         Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsInput)))
         Assert.That(BlockAt(1), [Is].InstanceOf(GetType(clsBlankSpace)))
+        Assert.That(Main.My.MyProject.Forms.frmPropertyWindow.pgProperties.SelectedObject, [Is].SameAs(BlockAt(0)), "the property window shows the ladder's block")
         frmmEditor.Undo()
         Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsBlankSpace)))
         Assert.That(frmmEditor.MyApp.CanUndo, [Is].False)
-        frmmEditor.Redo()
+        PressKey(Keys.Control Or Keys.Y)
         Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsInput)))
         Assert.That(BlockAt(1), [Is].InstanceOf(GetType(clsBlankSpace)))
         Assert.That(frmmEditor.MyApp.CanRedo, [Is].True)
