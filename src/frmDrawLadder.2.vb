@@ -477,12 +477,13 @@ Partial Public Class frmDrawLadder
     End Sub
 
     ''' <summary>
-    ''' Fits the scroll bars to the ladder and to the rows the editor shows.
+    ''' Fits the scroll bars to the ladder and to the rows the editor shows whole. As PageUp and
+    ''' PageDown take it, the view's rows run from its first to usmVisibleRows below it.
     ''' </summary>
     Private Sub UpdateScrollBars()
-        omLadderData.usmVisibleRows = CUShort(Math.Max(1, picDrawLadder.Height \ clsGrid.CELL_HEIGHT))
+        omLadderData.usmVisibleRows = CUShort(Math.Max(1, picDrawLadder.Height \ clsGrid.CELL_HEIGHT - 1))
         vsbDrawLad.Maximum = Math.Max(0, omLadderData.almContact.Count - 1)
-        vsbDrawLad.LargeChange = omLadderData.usmVisibleRows
+        vsbDrawLad.LargeChange = omLadderData.usmVisibleRows + 1
         vsbDrawLad.Value = Math.Min(omLadderData.ptmScreenStart.Y, vsbDrawLad.Maximum)
         hsbDrawLad.Maximum = clsGrid.NUM_OF_COLUMNS - 1
         hsbDrawLad.LargeChange = Math.Max(1, picDrawLadder.Width \ clsGrid.CELL_WIDTH)
@@ -852,11 +853,12 @@ Partial Public Class frmDrawLadder
     End Sub
 
     ''' <summary>
-    ''' Properties (context menu, F2): the property window with the selected cell's block.
+    ''' Properties (context menu, F2): the property window with the selected cell's block, in front.
     ''' </summary>
     Private Sub ctxtmnuProperties_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctxtmnuProperties.Click
         ContextHandler(picDrawLadder, New EventArgs)
         frmMain.ShowToolWindow(frmPropertyWindow, True)
+        frmPropertyWindow.BringToFront()
     End Sub
 
     Private Sub mnuViewPropertyWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewPropertyWindow.Click
@@ -865,6 +867,10 @@ Partial Public Class frmDrawLadder
 
     Private Sub mnuViewInfoWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewInfoWindow.Click
         frmMain.ShowToolWindow(frmInfoWindow, Not frmInfoWindow.Visible)
+    End Sub
+
+    Private Sub mnuViewStatusbar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewStatusbar.Click
+        frmMain.ShowStatusBar(Not mnuViewStatusbar.Checked)
     End Sub
     ''' <summary>
     ''' Sets, changes or removes the ladder's password: the current password must be given, and

@@ -191,7 +191,7 @@ Partial Public Class frmDrawLadder
         '
         Me.mnuFileNew.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.mnuFileNew.Image = CType(resources.GetObject("mnuFileNew.Image"), System.Drawing.Image)
-        Me.mnuFileNew.MergeAction = System.Windows.Forms.MergeAction.Replace
+        Me.mnuFileNew.MergeAction = System.Windows.Forms.MergeAction.MatchOnly
         Me.mnuFileNew.MergeIndex = 1
         Me.mnuFileNew.Name = "mnuFileNew"
         Me.mnuFileNew.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
@@ -203,7 +203,7 @@ Partial Public Class frmDrawLadder
         '
         Me.mnuFileOpen.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.mnuFileOpen.Image = CType(resources.GetObject("mnuFileOpen.Image"), System.Drawing.Image)
-        Me.mnuFileOpen.MergeAction = System.Windows.Forms.MergeAction.Replace
+        Me.mnuFileOpen.MergeAction = System.Windows.Forms.MergeAction.MatchOnly
         Me.mnuFileOpen.MergeIndex = 2
         Me.mnuFileOpen.Name = "mnuFileOpen"
         Me.mnuFileOpen.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
@@ -222,7 +222,7 @@ Partial Public Class frmDrawLadder
         '
         'ToolStripSeparator1
         '
-        Me.ToolStripSeparator1.MergeAction = System.Windows.Forms.MergeAction.Replace
+        Me.ToolStripSeparator1.MergeAction = System.Windows.Forms.MergeAction.MatchOnly
         Me.ToolStripSeparator1.MergeIndex = 3
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(185, 6)
@@ -341,14 +341,14 @@ Partial Public Class frmDrawLadder
         '
         'ToolStripSeparator30
         '
-        Me.ToolStripSeparator30.MergeAction = System.Windows.Forms.MergeAction.Replace
+        Me.ToolStripSeparator30.MergeAction = System.Windows.Forms.MergeAction.MatchOnly
         Me.ToolStripSeparator30.MergeIndex = 4
         Me.ToolStripSeparator30.Name = "ToolStripSeparator30"
         Me.ToolStripSeparator30.Size = New System.Drawing.Size(185, 6)
         '
         'mnuFileExit
         '
-        Me.mnuFileExit.MergeAction = System.Windows.Forms.MergeAction.Replace
+        Me.mnuFileExit.MergeAction = System.Windows.Forms.MergeAction.MatchOnly
         Me.mnuFileExit.Name = "mnuFileExit"
         Me.mnuFileExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
         Me.mnuFileExit.Size = New System.Drawing.Size(188, 22)
@@ -1279,7 +1279,7 @@ Partial Public Class frmDrawLadder
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoScroll = True
-        Me.AutoSize = True
+        Me.AutoSize = False
         Me.ClientSize = New System.Drawing.Size(827, 698)
         Me.ControlBox = False
         Me.Controls.Add(Me.picDrawLadder)

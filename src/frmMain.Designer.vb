@@ -182,8 +182,9 @@ Partial Class frmMain
         Me.StatusBar.Name = "StatusBar"
         Me.StatusBar.RenderMode = System.Windows.Forms.ToolStripRenderMode.ManagerRenderMode
         Me.StatusBar.Size = New System.Drawing.Size(1028, 22)
+        Me.StatusBar.AutoSize = False
         Me.StatusBar.TabIndex = 13
-        Me.StatusBar.Visible = False
+        Me.StatusBar.Visible = True
         '
         'staMenuDescriptionlbl
         '

@@ -9,12 +9,11 @@
 Public Class frmMain
 
     ''' <summary>
-    ''' The start: the help file beside the program, an editor with an empty ladder, the tools
-    ''' window with the block library, the information window and the property window.
+    ''' The start: the help file beside the program, the tools window with the block library, the
+    ''' information window, the property window and an editor with an empty ladder.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         hlpHelp.HelpNamespace = IO.Path.Combine(Application.StartupPath, My.Application.Info.AssemblyName & ".chm")
-        OpenEditor()
         frmSfbToolsWindow.MdiParent = Me
         frmSfbToolsWindow.Show()
         Dim ovProjectPanel As New clsProjectPanelView
@@ -26,13 +25,13 @@ Public Class frmMain
         ShowToolWindow(frmPropertyWindow, True)
         AddHandler frmInfoWindow.FormClosing, AddressOf ToolWindow_FormClosing
         AddHandler frmPropertyWindow.FormClosing, AddressOf ToolWindow_FormClosing
-        ' The tools window at the left, the property window at the right, the editor between
-        ' them over the information window.
+        ' The tools window at the left, the property window at the right, the information window
+        ' between them at the bottom; the editors open above it.
         Dim szlClient As Size = Controls.OfType(Of MdiClient)().First().ClientSize
         frmSfbToolsWindow.SetBounds(0, 0, frmSfbToolsWindow.Width, szlClient.Height)
         frmPropertyWindow.SetBounds(szlClient.Width - frmPropertyWindow.Width, 0, frmPropertyWindow.Width, szlClient.Height)
-        ActiveChild().SetBounds(frmSfbToolsWindow.Width, 0, frmPropertyWindow.Left - frmSfbToolsWindow.Width, szlClient.Height - frmInfoWindow.Height)
-        frmInfoWindow.SetBounds(frmSfbToolsWindow.Width, ActiveChild().Bottom, ActiveChild().Width, frmInfoWindow.Height)
+        frmInfoWindow.SetBounds(frmSfbToolsWindow.Width, szlClient.Height - frmInfoWindow.Height, frmPropertyWindow.Left - frmSfbToolsWindow.Width, frmInfoWindow.Height)
+        OpenEditor()
     End Sub
 
     ''' <summary>
@@ -61,6 +60,19 @@ Public Class frmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' Shows or hides the status bar; the View > Statusbar items' checks follow.
+    ''' </summary>
+    Public Sub ShowStatusBar(ByVal blnvShow As Boolean)
+        StatusBar.Visible = blnvShow
+        mnuViewStatusbar.Checked = blnvShow
+        If ActiveChild() IsNot Nothing Then ActiveChild().mnuViewStatusbar.Checked = blnvShow
+    End Sub
+
+    Private Sub mnuViewStatusbar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewStatusbar.Click
+        ShowStatusBar(Not mnuViewStatusbar.Checked)
+    End Sub
+
     Private Sub mnuViewPropertyWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewPropertyWindow.Click
         ShowToolWindow(frmPropertyWindow, Not frmPropertyWindow.Visible)
     End Sub
@@ -74,7 +86,7 @@ Public Class frmMain
         Dim ovLanguage As New UpdateLanguage
         ovLanguage.LoadResStrings(frmEditor)
         frmEditor.Show()
-        frmEditor.Location = New Point(frmSfbToolsWindow.Width, 0)
+        frmEditor.SetBounds(frmSfbToolsWindow.Width, 0, frmInfoWindow.Width, frmInfoWindow.Top)
         Return frmEditor
     End Function
 

@@ -132,11 +132,15 @@ Public Module mdlGenaralFunctions
     End Sub
 #End Region
 
+    Private frmmLastEditor As frmDrawLadder
+
     ''' <summary>
-    ''' The editor the user works in: the active child of frmMain, else its first editor.
+    ''' The editor the user works in: the active child of frmMain, else (while a tool window is
+    ''' active) the editor active last, else its first editor.
     ''' </summary>
     Public Function ActiveChild() As frmDrawLadder
-        If TypeOf frmMain.ActiveMdiChild Is frmDrawLadder Then Return CType(frmMain.ActiveMdiChild, frmDrawLadder)
+        If TypeOf frmMain.ActiveMdiChild Is frmDrawLadder Then frmmLastEditor = CType(frmMain.ActiveMdiChild, frmDrawLadder)
+        If Array.IndexOf(frmMain.MdiChildren, frmmLastEditor) >= 0 Then Return frmmLastEditor
         For Each frmChild As Form In frmMain.MdiChildren
             If TypeOf frmChild Is frmDrawLadder Then Return CType(frmChild, frmDrawLadder)
         Next

@@ -145,6 +145,28 @@ Public Class LadderTests
     End Sub
 
     <Test()>
+    Public Sub PageDownInTheStartsEditorShowsEveryRowOnceWithinTheWindow()
+        Dim frmEditor As frmDrawLadder = StartedEditor()
+        Dim rctClient As Rectangle = Main.My.MyProject.Forms.frmMain.Controls.OfType(Of MdiClient)().First().ClientRectangle
+        For Each frmOpened As frmDrawLadder In New frmDrawLadder() {Main.My.MyProject.Forms.frmMain.MdiChildren.OfType(Of frmDrawLadder)().First(), frmEditor}
+            Assert.That(rctClient.Contains(frmOpened.Bounds), [Is].True, "the editor within the main window")
+            Assert.That(frmOpened.ClientRectangle.Contains(frmOpened.vsbDrawLad.Bounds) And frmOpened.ClientRectangle.Contains(frmOpened.hsbDrawLad.Bounds), [Is].True, "its scroll bars within it")
+        Next
+        Dim ovGrid As clsGrid = frmEditor.omLadderData
+        Dim ilShown As Integer = ovGrid.usmVisibleRows + 1
+        Assert.That(ilShown * clsGrid.CELL_HEIGHT, [Is].InRange(frmEditor.picDrawLadder.Height - clsGrid.CELL_HEIGHT + 1, frmEditor.picDrawLadder.Height), "rows shown whole")
+        Assert.That(frmEditor.vsbDrawLad.Maximum - frmEditor.vsbDrawLad.LargeChange + 1, [Is].EqualTo(ovGrid.almContact.Count - ilShown), "the scroll bar's last page")
+        Do
+            Dim ilStart As Integer = ovGrid.ptmScreenStart.Y
+            frmEditor.PageDownFunctionality()
+            If ovGrid.ptmScreenStart.Y = ilStart Then Exit Do
+            Assert.That(ovGrid.ptmScreenStart.Y - ilStart, [Is].InRange(1, ilShown), "no row skipped")
+        Loop
+        Assert.That(ovGrid.ptmScreenStart.Y + ilShown, [Is].EqualTo(ovGrid.almContact.Count), "the last page ends on the last row")
+        frmEditor.Dispose()
+    End Sub
+
+    <Test()>
     Public Sub ConditionStackAnswersElseForTheInnermostOpenIf()
         Assert.That(oIf(omTrue), [Is].True)
         Assert.That(oIf(omFalse), [Is].False)

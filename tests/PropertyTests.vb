@@ -82,6 +82,20 @@ Public Class PropertyTests
     End Sub
 
     <Test()>
+    Public Sub PropertiesShowTheSelectedBlockInFrontOfTheEditors()
+        Dim frmProperties As frmPropertyWindow = Main.My.MyProject.Forms.frmPropertyWindow
+        Main.My.MyProject.Forms.frmMain.ShowToolWindow(frmProperties, False)
+        Dim ovCounter As New clsCounterUpDown(frmmEditor.omLadderData)
+        frmmEditor.PlaceBlock(ovCounter, New Point(0, 0))
+        frmmEditor.ClickCell(New Point((clsGrid.NUM_OF_COLUMNS - 1) * clsGrid.CELL_WIDTH + 5, 5))
+        frmmEditor.ctxtmnuProperties.PerformClick()
+        Assert.That(frmProperties.Visible, [Is].True)
+        Assert.That(frmProperties.pgProperties.SelectedObject, [Is].SameAs(ovCounter))
+        Assert.That(frmProperties.Parent.Controls.GetChildIndex(frmProperties), [Is].EqualTo(0), "in front")
+        Assert.That(ActiveChild(), [Is].SameAs(frmmEditor))
+    End Sub
+
+    <Test()>
     Public Sub EveryTypeConverterOffersItsChoices()
         Assert.That(ActiveChild(), [Is].SameAs(frmmEditor))
         Dim ovCounter As New clsCounterUpDown(frmmEditor.omLadderData)

@@ -28,4 +28,28 @@ Public Class StartTests
         Assert.That(Main.My.MyProject.Forms.frmInfoWindow.Visible And Main.My.MyProject.Forms.frmPropertyWindow.Visible, [Is].True)
     End Sub
 
+    <Test()>
+    Public Sub FileMenuKeepsItsItemsBesideTheEditorsAndStatusBarFollowsItsCheck()
+        Dim frm As frmMain = Main.My.MyProject.Forms.frmMain
+        frm.Show()
+        Dim frmEditor As frmDrawLadder = frm.MdiChildren.OfType(Of frmDrawLadder)().First()
+        Main.My.MyProject.Forms.frmPropertyWindow.Activate()
+        frmEditor.Activate()
+        Dim lmOwn() As ToolStripItem = {frm.mnuFileNew, frm.mnuFileOpen, frm.mnuFileRecentFiles, frm.mnuFileExit}
+        Assert.That(frm.mnuFile.DropDownItems, Has.Member(frmEditor.mnuFileSave).And.Member(frm.mnuFileExit))
+        For Each blnSimulating As Boolean In New Boolean() {True, False}
+            If blnSimulating Then frmEditor.SingleScan() Else frmEditor.StopScan()
+            For Each tsiItem As ToolStripItem In lmOwn
+                Assert.That(frm.mnuFile.DropDownItems.Contains(tsiItem) And tsiItem.Available, [Is].EqualTo(Not blnSimulating), tsiItem.Text)
+            Next
+        Next
+
+        Assert.That(frm.StatusBar.Visible And frm.mnuViewStatusbar.Checked, [Is].True)
+        For Each blnShown As Boolean In New Boolean() {False, True}
+            frmEditor.mnuViewStatusbar.PerformClick()
+            Assert.That(frm.StatusBar.Visible, [Is].EqualTo(blnShown))
+            Assert.That(frm.mnuViewStatusbar.Checked And frmEditor.mnuViewStatusbar.Checked, [Is].EqualTo(blnShown))
+        Next
+    End Sub
+
 End Class
