@@ -76,11 +76,13 @@
     End Sub
 
     ''' <summary>
-    ''' Names the variable and types it, and lists it in the watch collection given.
+    ''' Names the variable and types it as a variable of the ladder, and lists it in the watch
+    ''' collection given.
     ''' </summary>
     Public Sub InitVar(ByVal lvWatchColl As List(Of clsVar), ByVal strvName As String, ByVal usvType As UShort, ByVal btvBlockType As Byte, ByVal usvIndex As UShort)
         strmName = strvName
         usmType = usvType
+        btmSourceType = enmItemType.Addr
         If lvWatchColl IsNot Nothing AndAlso Not lvWatchColl.Contains(Me) Then lvWatchColl.Add(Me)
     End Sub
 

@@ -56,10 +56,8 @@ Public Class PropertyTests
         Assert.That(ovSub.opSrc1Add, [Is].SameAs(ovGrid.almAnaIpRegCollBuff(0)))
         Assert.That(ovSub.opDstAdd, [Is].SameAs(ovGrid.almAnaOpRegCollBuff(1)))
         Assert.That(ovSub.opSrc2Add.sdmVal, [Is].EqualTo(7))
-        Assert.That(frmmEditor.Compile(), [Is].Not.Null)
-        Assert.That(Main.My.MyProject.Forms.frmInfoWindow.lmEntries.Single().usmCategory, [Is].EqualTo(CUShort(clsErrorOrWarning.enmCategory.INFORMATION)), "no data type mismatch")
 
-        ' The counter's current count read by a subtraction in the simulation.
+        ' The counter's current count read by a subtraction, in the compile and the simulation.
         Dim ovCounter As New clsCounterUpDown(ovGrid)
         frmmEditor.PlaceBlock(New clsInput(ovGrid), New Point(0, 4))
         frmmEditor.PlaceBlock(ovCounter, New Point(0, 4))
@@ -69,6 +67,9 @@ Public Class PropertyTests
         SetText(ovCountSub, "Data Type", "WORD")
         SetText(ovCountSub, "Source 1", ovCounter(False) & "." & ResrcF.GetString("Current Count"))
         SetText(ovCountSub, "Source 2", "1")
+        SetText(ovCountSub, "Destination", "AO2")
+        Assert.That(frmmEditor.Compile(), [Is].Not.Null)
+        Assert.That(Main.My.MyProject.Forms.frmInfoWindow.lmEntries.Single().usmCategory, [Is].EqualTo(CUShort(clsErrorOrWarning.enmCategory.INFORMATION)), "no data type mismatch")
         Dim ovCount As clsCell = CType(ovGrid(New Point(0, 4)), clsInput).opSfbType
         CType(ovGrid(New Point(0, 7)), clsInput).opSfbType.blnpOutput = True
         For ilEdge As Integer = 1 To 3
@@ -78,7 +79,7 @@ Public Class PropertyTests
             frmmEditor.SingleScan()
         Next
         frmmEditor.StopScan()
-        Assert.That(ovCountSub.opDstAdd.sdmVal, [Is].EqualTo(2))
+        Assert.That(ovGrid.almAnaOpRegCollBuff(2).sdmVal, [Is].EqualTo(2))
     End Sub
 
     <Test()>
