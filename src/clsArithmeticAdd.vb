@@ -7,27 +7,24 @@ Public Class clsArithmeticAdd
     Private Shared ReadOnly strmTypeNames() As String = {"BYTE", "WORD", "DWORD", "SBYTE", "SWORD", "SDWORD"}
     Private Shared ReadOnly slmMin() As Long = {0, 0, 0, SByte.MinValue, Short.MinValue, Integer.MinValue}
     Private Shared ReadOnly slmMax() As Long = {Byte.MaxValue, UShort.MaxValue, UInteger.MaxValue, SByte.MaxValue, Short.MaxValue, Integer.MaxValue}
-    ''' <summary>
-    ''' The code of the first data type; the kinds of constant (enmAddType) follow the data types,
-    ''' as the blocks' CheckForErrors take a Source 2 of code 6 to 11 for a constant.
-    ''' </summary>
-    Private Const FIRST_TYPE_CODE As Byte = 0
 
     ''' <summary>
-    ''' The code of a data type given by name, 255 for a name that is none.
+    ''' The code of a data type given by name, its place in strmTypeNames (0 to 5; the kinds of
+    ''' constant, enmAddType, follow as 6 to 11, as the blocks' CheckForErrors take them), 255 for
+    ''' a name that is none.
     ''' </summary>
     Public Shared Function GetTypeData(ByVal strvValType As String) As Byte
         Dim ilIndex As Integer = Array.IndexOf(strmTypeNames, strvValType)
         If ilIndex < 0 Then Return Byte.MaxValue
-        Return CByte(FIRST_TYPE_CODE + ilIndex)
+        Return CByte(ilIndex)
     End Function
 
     ''' <summary>
     ''' The name of a data type given by code, "" for a code that is none.
     ''' </summary>
     Public Shared Function AssignDataType(ByVal btvTypeCode As Byte) As String
-        If btvTypeCode < FIRST_TYPE_CODE Or btvTypeCode >= FIRST_TYPE_CODE + strmTypeNames.Length Then Return ""
-        Return strmTypeNames(btvTypeCode - FIRST_TYPE_CODE)
+        If btvTypeCode >= strmTypeNames.Length Then Return ""
+        Return strmTypeNames(btvTypeCode)
     End Function
 
     ''' <summary>
