@@ -48,6 +48,11 @@ Public Class clsPlcLink
     Private Shared stmmPortIn As IO.Stream
     Private Shared strmPortName As String
     Private Shared tskmRead As Task(Of Integer)
+    ''' <summary>
+    ''' The requests sent on the open port whose answers have not been read, as those that ran out
+    ''' of time; the device answers each frame in turn.
+    ''' </summary>
+    Private Shared ilmUnanswered As Integer
     Private Shared ReadOnly abtmByte(0) As Byte
 
     ''' <summary>
@@ -67,6 +72,7 @@ Public Class clsPlcLink
         stmmPort = Nothing
         strmPortName = Nothing
         tskmRead = Nothing
+        ilmUnanswered = 0
         Dim spPort As New SerialPort(My.Settings.ComPort, My.Settings.BaudRate)
         Try
             spPort.Open()
@@ -93,8 +99,8 @@ Public Class clsPlcLink
     End Function
 
     ''' <summary>
-    ''' Sends a frame as it is and returns the data of the device's answer to it; an answer to
-    ''' another command, as one that came after its command ran out of time, is passed over. A
+    ''' Sends a frame as it is and returns the data of the device's answer to it; the late answers
+    ''' to requests that ran out of time, and an answer to another command, are passed over. A
     ''' port that broke since it was opened, as when the device went away, is opened afresh.
     ''' </summary>
     Public Function Exchange(ByVal abtvFrame() As Byte) As List(Of Byte)
@@ -108,6 +114,7 @@ Public Class clsPlcLink
             stmmPort.Write(abtvFrame, 0, abtvFrame.Length)
             stmmPort.Flush()
         End Try
+        ilmUnanswered += 1
         Dim btCommand As Byte
         Dim abtData() As Byte
         Do
@@ -118,8 +125,10 @@ Public Class clsPlcLink
             For ilByte As Integer = 0 To abtData.Length - 1
                 abtData(ilByte) = ReadByte()
             Next
+            ilmUnanswered -= 1
             If ReadByte() <> Checksum(btCommand, abtData) Then Throw New IO.InvalidDataException(ResrcF.GetString("errDeviceChecksum"))
-        Loop Until btCommand = abtvFrame(1) Or btCommand = NAK
+        Loop Until ilmUnanswered <= 0 And (btCommand = abtvFrame(1) Or btCommand = NAK)
+        ilmUnanswered = 0
         If btCommand = NAK Then Throw New IO.InvalidDataException(ResrcF.GetString("errDeviceRefused"))
         Return New List(Of Byte)(abtData)
     End Function

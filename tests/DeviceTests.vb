@@ -71,17 +71,28 @@ Public Class DeviceTests
         Assert.That(Main.My.MyProject.Forms.frmMain.staMenuTransferPrg.Value, [Is].EqualTo(16))
     End Sub
 
-    <Test()>
-    Public Sub LinkPassesOverALateAnswerAndOpensAfreshForADeviceStartedAgain()
-        Main.My.MySettings.Default.ComPort = Port("silent")
-        mnuDebugScanTimeClick()
+    ''' <summary>
+    ''' The answers written by the device behind the port "silent".
+    ''' </summary>
+    Private Sub Answer(ByVal ParamArray abtvAnswers()() As Byte)
         Using fsDevice As New IO.FileStream(Port("nothing"), IO.FileMode.Open, IO.FileAccess.Write, IO.FileShare.ReadWrite)
-            For Each abtAnswer As Byte() In {clsPlcLink.MakeFrame(clsPlcLink.enmCommand.SCAN_TIME, BitConverter.GetBytes(999US)), _
-                                              clsPlcLink.MakeFrame(clsPlcLink.enmCommand.DEVICE_INFO, New Byte() {1, &H20, 1, 0, 0, 0, 0, 0, 0, 0, 0, 0})}
+            For Each abtAnswer As Byte() In abtvAnswers
                 fsDevice.Write(abtAnswer, 0, abtAnswer.Length)
             Next
         End Using
+    End Sub
+
+    <Test()>
+    Public Sub LinkPassesOverLateAnswersAndOpensAfreshForADeviceStartedAgain()
+        Main.My.MySettings.Default.ComPort = Port("silent")
+        mnuDebugScanTimeClick()
+        Answer(clsPlcLink.MakeFrame(clsPlcLink.enmCommand.SCAN_TIME, BitConverter.GetBytes(999US)), _
+               clsPlcLink.MakeFrame(clsPlcLink.enmCommand.DEVICE_INFO, New Byte() {1, &H20, 1, 0, 0, 0, 0, 0, 0, 0, 0, 0}))
         Assert.That(New clsPlcLink().ReadDeviceInfo().uspModuleID, [Is].EqualTo(288), "the late scan time is passed over")
+        mnuDebugScanTimeClick()
+        Answer(clsPlcLink.MakeFrame(clsPlcLink.enmCommand.SCAN_TIME, BitConverter.GetBytes(999US)), _
+               clsPlcLink.MakeFrame(clsPlcLink.enmCommand.SCAN_TIME, BitConverter.GetBytes(50000US)))
+        Assert.That(New clsPlcLink().ReadScanTime(), [Is].EqualTo(50000), "the late answer to the same command is passed over")
 
         Main.My.MySettings.Default.ComPort = Port("plc")
         mnuDebugScanTimeClick()
