@@ -536,6 +536,8 @@ Partial Public Class frmDrawLadder
     End Sub
 
     Private Sub picDrawLadder_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles picDrawLadder.MouseDown
+        ' The ladder takes the focus, so the keys reach the editor alone, not a scroll bar as well.
+        picDrawLadder.Focus()
         ptmDragStart = e.Location
         If e.Button = MouseButtons.Left Then omSelectTool = New clsSelectTool(e.X, e.Y, e.X, e.Y)
     End Sub

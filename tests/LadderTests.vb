@@ -167,6 +167,16 @@ Public Class LadderTests
     End Sub
 
     <Test()>
+    Public Sub AClickOnTheLadderTakesTheKeysFromTheScrollBar()
+        Dim frmEditor As frmDrawLadder = StartedEditor()
+        frmEditor.vsbDrawLad.Focus()
+        Assert.That(frmEditor.vsbDrawLad.Focused, [Is].True)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frmEditor.picDrawLadder, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Assert.That(frmEditor.vsbDrawLad.Focused, [Is].False, "PageDown then pages the view once, not again in the scroll bar")
+        frmEditor.Dispose()
+    End Sub
+
+    <Test()>
     Public Sub ConditionStackAnswersElseForTheInnermostOpenIf()
         Assert.That(oIf(omTrue), [Is].True)
         Assert.That(oIf(omFalse), [Is].False)
