@@ -756,12 +756,16 @@ Partial Public Class frmDrawLadder
         Return True
     End Function
 
+    ''' <summary>
+    ''' Save and Save As act on the editor in front: Mono gives a shortcut key to the first enabled
+    ''' menu item with it, of whichever editor.
+    ''' </summary>
     Private Sub mnuFileSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileSave.Click
-        Save()
+        ActiveChild().Save()
     End Sub
 
     Private Sub mnuFileSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileSaveAs.Click
-        SaveAs()
+        ActiveChild().SaveAs()
     End Sub
 
     Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click

@@ -83,6 +83,8 @@ Public Class frmMain
     Public Function OpenEditor() As frmDrawLadder
         Dim frmEditor As New frmDrawLadder
         frmEditor.MdiParent = Me
+        ' Mono raises MdiChildActivate for a new child only; the editor's Activated follows each switch.
+        AddHandler frmEditor.Activated, AddressOf UpdateSavebtn
         Dim ovLanguage As New UpdateLanguage
         ovLanguage.LoadResStrings(frmEditor)
         frmEditor.Show()
