@@ -816,6 +816,30 @@ Partial Public Class frmDrawLadder
     End Sub
 
     ''' <summary>
+    ''' A shortcut key of the editor's menus goes to its own menu item, in its menu bar or, while it
+    ''' is in front, merged into the main window's; the item takes it when enabled. Mono gives it to
+    ''' the first enabled menu item with it, of whichever editor.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Dim ovItem As ToolStripMenuItem = If(FindShortcutItem(MdiChildMenuBar.Items, keyData), FindShortcutItem(frmMain.MdiParentMenuBar.Items, keyData))
+        If ovItem Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+        If ovItem.Enabled Then ovItem.PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The menu item among ovItems and their submenus whose shortcut key is keyData, or Nothing.
+    ''' </summary>
+    Private Function FindShortcutItem(ByVal ovItems As ToolStripItemCollection, ByVal keyData As Keys) As ToolStripMenuItem
+        For Each ovItem As ToolStripMenuItem In ovItems.OfType(Of ToolStripMenuItem)()
+            If ovItem.ShortcutKeys = keyData Then Return ovItem
+            Dim ovFound As ToolStripMenuItem = FindShortcutItem(ovItem.DropDownItems, keyData)
+            If ovFound IsNot Nothing Then Return ovFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' PageUp and PageDown move the visible rows by a page; F2 opens the properties of the
     ''' selected cell and F4 the property window; Ctrl+Z undoes and Ctrl+Y redoes.
     ''' </summary>

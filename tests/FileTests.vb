@@ -54,10 +54,23 @@ Public Class FileTests
         frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 0))
         Dim frmOther As frmDrawLadder = frm.OpenEditor()
         Assert.That(frm.tlbSavebtn.Enabled Or frm.tlbUndobtn.Enabled Or frmOther.mnuFileSave.Enabled, [Is].False, "the other, unchanged ladder")
+        frmOther.PlaceBlock(New clsInput(frmOther.omLadderData), New Point(0, 0))
+        frmOther.PlaceBlock(New clsInput(frmOther.omLadderData), New Point(0, 1))
         frmmEditor.strmFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "MainTests", "first.lad")
         frmOther.strmFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "MainTests", "other.lad")
-        frmmEditor.mnuFileSave.PerformClick()
-        Assert.That(frmOther.Text = "other.lad" And frmmEditor.MyApp.SaveUndoRedoFlag, [Is].True, "Ctrl+S, given to the first enabled Save, saves the ladder in front")
+        PressShortcut(frmOther, Keys.Control Or Keys.S)
+        Assert.That(frmOther.Text = "other.lad" And frmmEditor.MyApp.SaveUndoRedoFlag, [Is].True, "Ctrl+S saves the ladder in front")
+        PressShortcut(frmOther, Keys.F7)
+        Assert.That(Main.My.MyProject.Forms.frmInfoWindow.lmEntries.Single().strpDescription, [Is].EqualTo(String.Format(ResrcF.GetString("msgProgramSize"), frmOther.Compile().Count)), "F7 compiles it")
+        frmmEditor.SingleScan()
+        PressShortcut(frmOther, Keys.Control Or Keys.F5)
+        Assert.That(frmmEditor.omLadderData.blnRunOrEditMode, [Is].True, "Ctrl+F5 in front leaves the ladder behind in simulation")
+        frmmEditor.StopScan()
+        PressShortcut(frmOther, Keys.F5)
+        PressShortcut(frmOther, Keys.F9)
+        Assert.That(frmOther.omLadderData.blnRunOrEditMode And Not frmmEditor.omLadderData.blnRunOrEditMode, [Is].True, "F5 and F9 scan the ladder in front")
+        PressShortcut(frmOther, Keys.Control Or Keys.F5)
+        Assert.That(frmOther.omLadderData.blnRunOrEditMode, [Is].False, "Ctrl+F5 stops it")
         frmOther.Close()
         Assert.That(frm.tlbSavebtn.Enabled And frm.tlbUndobtn.Enabled And frmmEditor.mnuFileSave.Enabled And frmmEditor.mnuEditUndo.Enabled, [Is].True, "the changed ladder, in front again")
         frm.tlbUndobtn.PerformClick()
@@ -75,6 +88,13 @@ Public Class FileTests
     ''' </summary>
     Private Sub PressKey(ByVal kyvKey As Keys)
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frmmEditor, New Object() {New KeyEventArgs(kyvKey)})
+    End Sub
+
+    ''' <summary>
+    ''' A shortcut key pressed on the ladder of frmvEditor, as the program's key routing gets it.
+    ''' </summary>
+    Private Shared Sub PressShortcut(ByVal frmvEditor As frmDrawLadder, ByVal kyvKey As Keys)
+        frmvEditor.picDrawLadder.PreProcessMessage(Message.Create(frmvEditor.picDrawLadder.Handle, &H100, New IntPtr(kyvKey), IntPtr.Zero))
     End Sub
 
     <Test()>
