@@ -172,7 +172,6 @@
                     ConvertBytesToData(value, usmIndex)
                     btmType = clsContact.enmContactType.NC
                 ElseIf btAppData = 64 Then
-                    ConvertBytesToData(value, DirectCast(opSfbType, clsCoil).btmBlockType)
                     btmType = clsContact.enmContactType.CONNECTION
                 ElseIf btAppData = 208 Then
                     ConvertBytesToData(value, DirectCast(opSfbType, clsCoil).btmBlockType)

@@ -109,6 +109,10 @@ Public Class LadderTests
         ovReadContact.lpData = New List(Of Byte)(lmContactData)
         Assert.That(ovReadContact.btpType, [Is].EqualTo(CByte(clsContact.enmContactType.IMM_NC)))
         Assert.That(ovReadContact.lpData, [Is].EqualTo(lmContactData))
+        Dim lmConnection As New List(Of Byte) From {64, 32}
+        ovReadContact.lpData = lmConnection
+        Assert.That(ovReadContact.btpType, [Is].EqualTo(CByte(clsContact.enmContactType.CONNECTION)))
+        Assert.That(lmConnection, [Is].EqualTo(New Byte() {32}), "a connection's data is its header byte alone")
     End Sub
 
     <Test()>
