@@ -58,14 +58,15 @@ Imports System.ComponentModel
         Set(ByVal Value As String)
             Dim dbpVal As Double      'Local variable
 
-            ' Out-of-range entries are ignored and the previous setpoint is kept.
-            If Val(Value) < 0 Or Val(Value) > 999999 Then
+            ' Entries that are no number in the current culture, or out of range, are ignored and
+            ' the previous setpoint is kept.
+            If Not Double.TryParse(Value, Globalization.NumberStyles.Float, Nothing, dbpVal) OrElse dbpVal < 0 Or dbpVal > 999999 Then
                 Exit Property
             End If
 
             ' Values are held as hundredths, so "12.5" is stored as 1250 and shown again as
             ' "12.50".
-            dbpVal = CDbl(Value) * 100
+            dbpVal = dbpVal * 100
 
             'Update SV value of hour counter
             oulmMnSV.sdmVal = CLng(dbpVal)

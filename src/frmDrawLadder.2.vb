@@ -320,7 +320,7 @@ Partial Public Class frmDrawLadder
         'Do not show the property window if the current mode is not edit mode
         If omLadderData.blnRunOrEditMode = True Then Exit Sub
 
-        If omLadderData.IsCursorInRange(ptmMousePointer) = True Then Exit Sub
+        If omLadderData.IsCursorInRange(ptmMousePointer) = False Then Exit Sub
         
         omLadderData.GetCellObj(omLadderData.ptmGridCursor)
 

@@ -42,6 +42,19 @@ Public Class PropertyTests
         Assert.That(ovModulus.opSrc2Add.btmSourceType, [Is].EqualTo(CByte(enmItemType.C)))
         SetText(ovModulus, "Source 2", "300")
         Assert.That(ovModulus.opSrc2Add.sdmVal, [Is].EqualTo(20), "a BYTE block refuses 300")
+
+        Dim ovHourCounter As New clsHourCounter(ovGrid)
+        SetText(ovHourCounter, "Maintenance SV", "12.5")
+        SetText(ovHourCounter, "Maintenance SV", "abc")
+        Assert.That(ovHourCounter.MnSV, [Is].EqualTo(Format(12.5, "0.00")), "text that is no number is ignored")
+        Dim ciCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            SetText(ovHourCounter, "Maintenance SV", "1.5")
+            Assert.That(ovHourCounter.MnSV, [Is].EqualTo("12,50"), "a comma culture's entry with a dot is ignored")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ciCulture
+        End Try
     End Sub
 
     <Test()>
@@ -94,6 +107,12 @@ Public Class PropertyTests
         Assert.That(frmProperties.pgProperties.SelectedObject, [Is].SameAs(ovCounter))
         Assert.That(frmProperties.Parent.Controls.GetChildIndex(frmProperties), [Is].EqualTo(0), "in front")
         Assert.That(ActiveChild(), [Is].SameAs(frmmEditor))
+
+        frmmEditor.PlaceBlock(New clsOutput(frmmEditor.omLadderData, clsOutput.enmOutputType.STATE_CHANGE_COIL), New Point(0, 3))
+        frmmEditor.ClickCell(New Point((clsGrid.NUM_OF_COLUMNS - 1) * clsGrid.CELL_WIDTH + 5, 3 * clsGrid.CELL_HEIGHT + 5))
+        Main.My.MyProject.Forms.frmMain.ShowToolWindow(frmProperties, False)
+        frmmEditor.Show_Property_Window()
+        Assert.That(frmProperties.Visible, [Is].True, "F4 on a coil, the pointer on the ladder")
     End Sub
 
     <Test()>
