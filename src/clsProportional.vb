@@ -357,11 +357,12 @@ Imports System.ComponentModel
         If oIf(lmIp(0).omLevelTrg.opValue) = True Then
             ousmCurTime.opValue += ousgTmrTickCopy.opValue
             If oIf(ousmCurTime >= ousmSampleTime) = True Then
-                ' The three steps reuse oslmOpVal, so their order gives (SetPoint - CV) x
-                ' stored gain + Bias. Example: set point 500, current value 450, stored gain
-                ' 25 and bias 100 give 50 x 25 + 100 = 1350.
+                ' The steps reuse oslmOpVal, so their order gives (SetPoint - CV) x stored
+                ' gain / 10 + Bias, the gain being stored in tenths. Example: set point 500,
+                ' current value 450, gain 2.5 (stored 25) and bias 100 give 50 x 25 / 10 + 100 = 225.
                 oslmOpVal.opValue = ossmSetPoint.opValue - ossmCV.opValue
                 oslmOpVal.opValue *= ousmGain.opValue
+                oslmOpVal.sdmVal \= 10
                 oslmOpVal.opValue += ossmBias.opValue
 
                 ' Restarting at zero drops any time that ran past the sample period.

@@ -358,6 +358,7 @@ Public Class clsRetentiveCounterDown
                     End If
                     oEndIf()
                 End If
+                oEndIf()
             End If
             oEndIf()
         End If

@@ -141,6 +141,19 @@ Public Class SimulationTests
         Assert.That(ovUp.CurrentValue, [Is].EqualTo(0), "reset")
         Assert.That(ovUp.blnpOutput, [Is].False)
         Assert.That(ovDown.CurrentValue, [Is].EqualTo(2), "reload")
+        Assert.Throws(Of InvalidOperationException)(Sub() oElse(), "every condition the scans opened is closed")
+    End Sub
+
+    <Test()>
+    Public Sub ProportionalBlockGivesTheErrorTimesTheGainTheUserSetPlusBias()
+        Dim ovInput As clsCell = PlaceInput(0)
+        Dim ovBlock As clsProportional = Place(New clsProportional(omGrid), 0)
+        ovBlock.Gain = 2.5
+        ovBlock.SetPoint = 500
+        ovBlock.Bias = 100
+        ovBlock.CurrentValue.sdmVal = 450
+        ScanWith(True, ovInput)
+        Assert.That(ovBlock.PIDOutput.sdmVal, [Is].EqualTo(50 * 2.5 + 100))
     End Sub
 
     <Test()>
