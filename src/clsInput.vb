@@ -114,7 +114,7 @@
             'Long Line Left
             omGrid.DrawLine(ogdiPen, ptvPos + New Point(0, 30), ptvPos + New Point(36, 30))
             'Left Short Line Vertical
-            omGrid.DrawLine(ogdiPen, ptvPos + New Point(36, 22), ptvPos + New Point(36, 59))
+            omGrid.DrawLine(ogdiPen, ptvPos + New Point(36, 22), ptvPos + New Point(36, 38))
 
             'Line
             omGrid.DrawLine(ogdiPen, ptvPos + New Point(59, 22), ptvPos + New Point(59, 38))

@@ -558,7 +558,7 @@ Partial Public Class frmDrawLadder
         'mnuEditJumpPreviesBlock
         '
         Me.mnuEditJumpPreviesBlock.Name = "mnuEditJumpPreviesBlock"
-        Me.mnuEditJumpPreviesBlock.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Down), System.Windows.Forms.Keys)
+        Me.mnuEditJumpPreviesBlock.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Up), System.Windows.Forms.Keys)
         Me.mnuEditJumpPreviesBlock.Size = New System.Drawing.Size(209, 22)
         Me.mnuEditJumpPreviesBlock.Tag = "Previes Block"
         Me.mnuEditJumpPreviesBlock.Text = "Previes Block"
@@ -566,7 +566,7 @@ Partial Public Class frmDrawLadder
         'mnuEditJumpNextBlock
         '
         Me.mnuEditJumpNextBlock.Name = "mnuEditJumpNextBlock"
-        Me.mnuEditJumpNextBlock.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Up), System.Windows.Forms.Keys)
+        Me.mnuEditJumpNextBlock.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Down), System.Windows.Forms.Keys)
         Me.mnuEditJumpNextBlock.Size = New System.Drawing.Size(209, 22)
         Me.mnuEditJumpNextBlock.Tag = "Next Block"
         Me.mnuEditJumpNextBlock.Text = "Next Block"
