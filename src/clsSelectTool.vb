@@ -1,6 +1,4 @@
-Imports UIEditorLib.Formatting
 Imports System.Windows.Forms
-Imports UIEditorLib
 
 Class clsRungInfo
     Public ptmPrevStart As Point
