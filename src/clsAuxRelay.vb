@@ -251,11 +251,11 @@
             If oIf(Me.lmIp.Item(0).omPosEdgeTrg.Item(0).opValue) Then
                 Me.lmOp.Item(0).opValue = Not (Me.lmOp.Item(0).opValue)
             End If
-            oEndif()
+            oEndIf()
         End If
         If Me.btmType = 2 Then
             ' Reset (input 1) is tested first, and set (input 0) only inside the oElse branch,
-            ' so reset wins when both are high. Each oIf must keep its matching oEndif.
+            ' so reset wins when both are high. Each oIf must keep its matching oEndIf.
             If oIf(Me.lmIp.Item(1).omLevelTrg.opValue) Then
                 Me.lmOp.Item(0).opValue = omFalse
             End If
@@ -263,9 +263,9 @@
                 If oIf(Me.lmIp.Item(0).omLevelTrg.opValue) Then
                     Me.lmOp.Item(0).opValue = omTrue
                 End If
-                oEndif()
+                oEndIf()
             End If
-            oEndif()
+            oEndIf()
         End If
     End Sub
 End Class

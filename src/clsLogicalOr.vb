@@ -177,25 +177,25 @@ Imports System.ComponentModel
 
         'Verify for errors/warnings corresponding to source and destination.
         If (omSrc1.strmErrName = ResrcF.GetString("LocalVarErrString")) Or (omSrc2.strmErrName = ResrcF.GetString("LocalVarErrString")) Or (omDst.strmErrName = ResrcF.GetString("LocalVarErrString")) Then
-            configureCoilParameter(ptvPos, Me.strpName)
+            ConfigureCoilParameter(ptvPos, Me.strpName)
         End If
 
         'Verify whether the source and destination is not set to LOCAL/EXTERNAL as their source type.
         If omSrc1.btmSourceType = enmVariableType.None Or omSrc2.btmSourceType = enmVariableType.None Or omDst.btmSourceType = enmVariableType.None Then
-            configureCoilParameter(ptvPos, Me.strpName)
+            ConfigureCoilParameter(ptvPos, Me.strpName)
         End If
 
         'Verify whether the source and destination data types are of same types for all comparison registers
         Type = clsArithmeticAdd.GetTypeData(strmValType)
         ' Source 2 is left out here because it gets its own checks below.
         If Not (Type = omSrc1.usmType) Or Not (Type = omDst.usmType) Then
-            dataTypeMisMatchFound(ptvPos, Me.strpName)
+            DataTypeMisMatchFound(ptvPos, Me.strpName)
         End If
 
         'If source 2 is either temparary or direct address then check for data type missmatch
         'If source 2 is a value in the tag bar, check for its data range
         If Not clsArithmeticAdd.ValidateData(omSrc2, strmValType, False, Nothing) Then
-            dataTypeMisMatchFound(ptvPos, Me.strpName)
+            DataTypeMisMatchFound(ptvPos, Me.strpName)
         End If
 
         ' Source 2 types 6 to 11 get a range check against the block's data type. Any other type
@@ -206,7 +206,7 @@ Imports System.ComponentModel
             End If
         Else
             If Not (Type = omSrc2.usmType) Then
-                dataTypeMisMatchFound(ptvPos, Me.strpName)
+                DataTypeMisMatchFound(ptvPos, Me.strpName)
             End If
         End If
     End Sub

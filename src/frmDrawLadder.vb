@@ -429,7 +429,7 @@ Partial Public Class frmDrawLadder
     ''' </summary>
     Private Shared Function IsContactBlock(ByVal ovCell As clsCell) As Boolean
         Return TypeOf ovCell Is clsContact Or TypeOf ovCell Is clsInput Or TypeOf ovCell Is clsNotContact Or _
-            TypeOf ovCell Is clsPosEdgContact Or TypeOf ovCell Is ClsNegEdgContact Or TypeOf ovCell Is ClsFirstScanContact
+            TypeOf ovCell Is clsPosEdgContact Or TypeOf ovCell Is clsNegEdgContact Or TypeOf ovCell Is clsFirstScanContact
     End Function
 
     ''' <summary>

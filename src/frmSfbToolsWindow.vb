@@ -78,8 +78,8 @@ Public Class frmSfbToolsWindow
             Case 401 : Return New clsContact(ovGrid, clsContact.enmContactType.NC)
             Case 402 : Return New clsNotContact(ovGrid)
             Case 403 : Return New clsPosEdgContact(ovGrid, 0)
-            Case 404 : Return New ClsNegEdgContact(ovGrid, 0)
-            Case 405 : Return New ClsFirstScanContact(ovGrid, 0)
+            Case 404 : Return New clsNegEdgContact(ovGrid, 0)
+            Case 405 : Return New clsFirstScanContact(ovGrid, 0)
         End Select
         Return Nothing
     End Function

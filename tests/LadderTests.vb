@@ -80,8 +80,8 @@ Public Class LadderTests
         Dim ovGrid As New clsGrid
         Dim lmFactories As New List(Of Func(Of clsCoil)) From {
             Function() New clsInput(ovGrid), Function() New clsOutput(ovGrid, clsOutput.enmOutputType.BISTABLE_SET_RESET_COIL),
-            Function() New clsNotContact(ovGrid), Function() New clsPosEdgContact(ovGrid, 1), Function() New ClsNegEdgContact(ovGrid, 1),
-            Function() New ClsFirstScanContact(ovGrid, 1), Function() New clsAuxRelay(ovGrid, 1), Function() New clsCounterUpDown(ovGrid),
+            Function() New clsNotContact(ovGrid), Function() New clsPosEdgContact(ovGrid, 1), Function() New clsNegEdgContact(ovGrid, 1),
+            Function() New clsFirstScanContact(ovGrid, 1), Function() New clsAuxRelay(ovGrid, 1), Function() New clsCounterUpDown(ovGrid),
             Function() New clsRetentiveCounterUp(ovGrid), Function() New clsRetentiveCounterDown(ovGrid), Function() New clsRetentiveCounterUpDown(ovGrid),
             Function() New clsHourCounter(ovGrid), Function() New clsArithmeticMod(ovGrid), Function() New clsArithmeticSub(ovGrid),
             Function() New clsLogicalOr(ovGrid), Function() New clsMove(ovGrid), Function() New clsProportionalIntegral(ovGrid),

@@ -86,9 +86,9 @@ Public Class SimulationTests
         Dim ovInputs() As clsCell = {PlaceInput(0), PlaceInput(1)}
         Dim ovPosEdge As clsPosEdgContact = New clsPosEdgContact(omGrid, 0)
         frmmEditor.PlaceBlock(ovPosEdge, New Point(1, 0))
-        Dim ovNegEdge As ClsNegEdgContact = New ClsNegEdgContact(omGrid, 0)
+        Dim ovNegEdge As clsNegEdgContact = New clsNegEdgContact(omGrid, 0)
         frmmEditor.PlaceBlock(ovNegEdge, New Point(1, 1))
-        Dim ovFirstScan As ClsFirstScanContact = New ClsFirstScanContact(omGrid, 0)
+        Dim ovFirstScan As clsFirstScanContact = New clsFirstScanContact(omGrid, 0)
         frmmEditor.PlaceBlock(ovFirstScan, New Point(0, 2))
 
         ScanWith(False, ovInputs)
