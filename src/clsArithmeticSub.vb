@@ -134,7 +134,7 @@ Imports System.ComponentModel
         Get
             ' False converts to 0, so calls such as lpData(False) also take this branch and
             ' serialise the block; only 1 skips it and returns lmData unchanged.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ' Write order is fixed: marker byte 96, block type, index, data type code, then
                 ' Source 1, Source 2 and Destination. The setter below reads the same fields in
                 ' the same order, minus the marker, so both must change together.
@@ -152,7 +152,7 @@ Imports System.ComponentModel
             Dim btmData As Byte
             ' Fields are read in the getter's order, starting at the block type, because the
             ' setter takes no marker byte.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 mdlGenaralFunctions.ConvertBytesToData(value, btmBlockType)
                 mdlGenaralFunctions.ConvertBytesToData(value, usmIndex)
                 mdlGenaralFunctions.ConvertBytesToData(value, btmData)

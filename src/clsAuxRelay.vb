@@ -101,7 +101,7 @@
         Get
             ' Fields are written as block code 96, then subtype, then index. btmType itself is
             ' not written.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 'BLOCK TYPE
                 ConvertDataToBytes(lmData, CByte(96))
                 'BLOCK SUBTYPE
@@ -114,7 +114,7 @@
             Return lmData
         End Get
         Set(ByVal value As List(Of Byte))
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
 
                 ' Reads subtype then index, in the same order as the getter, but does not read
                 ' the leading 96.

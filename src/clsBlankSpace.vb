@@ -73,7 +73,7 @@
         Get
             ' Passing 1 returns lmData untouched; any other value, including the default 0, runs
             ' ConvertDataToBytes(lmData, 16) first.
-            If btmSetVal = 1 Then
+            If btmSetVal = enmFileType.TopologyVarFileType Then
             Else
                 ConvertDataToBytes(lmData, 16)
             End If

@@ -134,7 +134,7 @@
     ''' </summary>
     Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 If btmType = enmContactType.NO Then
                     ConvertDataToBytes(lmData, CByte(32))
                     ConvertDataToBytes(lmData, DirectCast(opSfbType, clsCoil).btmBlockType)
@@ -160,7 +160,7 @@
         Set(ByVal value As List(Of Byte))
             ' Reading needs opSfbType already set to a clsCoil, because the block type is written
             ' into it. An unknown header byte leaves btmType unchanged.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 Dim btAppData As Byte
                 ConvertBytesToData(value, btAppData)
                 If btAppData = 32 Then

@@ -87,7 +87,7 @@ Public Class clsCounterUpDown
       Get
          ' With btmSetVal = 1 only the two thresholds are handled, otherwise the header (96, block
          ' type, index). Set must read in the same order that Get writes.
-         If btmSetVal <> 1 Then
+         If btmSetVal <> enmFileType.TopologyVarFileType Then
             ConvertDataToBytes(lmData, CByte(96))
             ConvertDataToBytes(lmData, btmBlockType)
             ConvertDataToBytes(lmData, usmIndex)
@@ -98,7 +98,7 @@ Public Class clsCounterUpDown
          Return lmData
       End Get
       Set(ByVal value As List(Of Byte))
-         If btmSetVal <> 1 Then
+         If btmSetVal <> enmFileType.TopologyVarFileType Then
             ConvertBytesToData(value, btmBlockType)
             ConvertBytesToData(value, usmIndex)
          Else

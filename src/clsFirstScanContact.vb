@@ -34,7 +34,7 @@
         Get
             ' Only btmSetVal 1 skips the record. Any other value writes the marker, then block
             ' type, type and index, in that order.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertDataToBytes(lmData, CByte(AscW("`")))
                 ConvertDataToBytes(lmData, btmBlockType)
                 ConvertDataToBytes(lmData, btpType)
@@ -45,7 +45,7 @@
         Set(ByVal value As List(Of Byte))
             ' Fields are read back in the order the getter writes them after the marker, so
             ' the two lists must change together.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, btpType)
                 ConvertBytesToData(value, usmIndex)

@@ -104,7 +104,7 @@ Imports System.ComponentModel
         Get
             ' Mode 1 carries only the Maintenance SV; any other mode carries the block type and
             ' index.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertDataToBytes(lmData, CByte(96))
                 ConvertDataToBytes(lmData, btmBlockType)
                 ConvertDataToBytes(lmData, usmIndex)
@@ -116,7 +116,7 @@ Imports System.ComponentModel
             Return lmData
         End Get
         Set(ByVal value As List(Of Byte))
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)
             Else

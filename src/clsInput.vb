@@ -68,7 +68,7 @@
     ''' </summary>
     Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 Call ConvertDataToBytes(lmData, CByte(96))
                 Call ConvertDataToBytes(lmData, btmBlockType)
                 Call ConvertDataToBytes(lmData, usmIndex)
@@ -76,7 +76,7 @@
             Return lmData
         End Get
         Set(ByVal value As List(Of Byte))
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 Call ConvertBytesToData(value, btmBlockType)
                 Call ConvertBytesToData(value, usmIndex)
             End If

@@ -112,7 +112,7 @@ Imports System.ComponentModel
         Get
             ' A value of 1 returns lmData as it stands. Any other value appends this block's
             ' fields to lmData.
-            If btmSetVal = 1 Then
+            If btmSetVal = enmFileType.TopologyVarFileType Then
                 'do nothing
             Else
                 ' The field order here is the saved layout, and the Set below must read the fields
@@ -135,7 +135,7 @@ Imports System.ComponentModel
         Set(ByVal value As List(Of Byte))
             Dim btSettype As Byte
 
-            If btmSetVal = 1 Then
+            If btmSetVal = enmFileType.TopologyVarFileType Then
                 'do nothing
             Else
                 ConvertBytesToData(value, btmBlockType)

@@ -126,7 +126,7 @@ Imports System.ComponentModel
 
         Get
             ' With btmSetVal 1 nothing is appended and lmData is returned unchanged.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ' Field order must match the setter: type code, source, destination. The setter
                 ' begins at the block type and does not read the &H60.
                 ConvertDataToBytes(lmData, &H60)
@@ -142,7 +142,7 @@ Imports System.ComponentModel
 
         Set(ByVal lmDatas As List(Of Byte))
 
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
 
                 ConvertBytesToData(lmDatas, btmBlockType)
                 ConvertBytesToData(lmDatas, usmIndex)
@@ -573,7 +573,7 @@ End Class
         Get
             ' Same layout as the proportional block, with integral time in place of bias; field
             ' order must match the setter.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertDataToBytes(lmData, &H60)
                 ConvertDataToBytes(lmData, btmBlockType)
                 ConvertDataToBytes(lmData, usmIndex)
@@ -591,7 +591,7 @@ End Class
         End Get
         Set(ByVal lmDatas As List(Of Byte))
 
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
 
                 ConvertBytesToData(lmDatas, btmBlockType)
                 ConvertBytesToData(lmDatas, usmIndex)

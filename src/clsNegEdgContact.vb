@@ -30,7 +30,7 @@
     Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
             ' The record is marker, block type, type, index. Only btmSetVal 1 skips it.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertDataToBytes(lmData, CByte(AscW("`")))
                 ConvertDataToBytes(lmData, btmBlockType)
                 ConvertDataToBytes(lmData, btpType)
@@ -40,7 +40,7 @@
         End Get
         Set(ByVal value As List(Of Byte))
             ' The read order must match the getter's write order after the marker.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, btpType)
                 ConvertBytesToData(value, usmIndex)

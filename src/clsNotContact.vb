@@ -27,7 +27,7 @@
         Get
             ' With no type byte the record is only marker, block type and index, one field
             ' shorter than the other contacts.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertDataToBytes(lmData, CByte(AscW("`")))
                 ConvertDataToBytes(lmData, btmBlockType)
                 ConvertDataToBytes(lmData, usmIndex)
@@ -35,7 +35,7 @@
             Return lmData
         End Get
         Set(ByVal value As List(Of Byte))
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ' The read order must match the getter's write order after the marker.
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)

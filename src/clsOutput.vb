@@ -217,7 +217,7 @@
         Get
             ' A value of 1 skips conversion in both directions, and the getter then returns lmData
             ' as it stands.
-            If (btmSetVal <> 1) Then
+            If (btmSetVal <> enmFileType.TopologyVarFileType) Then
                 ' The appended order is the byte 96, then block type, index and type. The setter
                 ' reads the same fields from block type onward.
                 ConvertDataToBytes(lmData, CByte(96))
@@ -229,7 +229,7 @@
         End Get
 
         Set(ByVal value As Generic.List(Of Byte))
-            If (btmSetVal <> 1) Then
+            If (btmSetVal <> enmFileType.TopologyVarFileType) Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)
                 ' The type byte is optional. If the data ends after the index, btmType keeps its

@@ -32,7 +32,7 @@ Public Class clsPosEdgContact
     Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
             '---Section common from clsBlock. ----------------
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ' The setter reads no tag byte and starts at the block type, so the three fields
                 ' after this tag must stay in the same order as the Set section.
                 ConvertDataToBytes(lmData, CByte(96))    'Coil block
@@ -44,7 +44,7 @@ Public Class clsPosEdgContact
         End Get
         Set(ByVal value As List(Of Byte))
             '---Section common from clsBlock. ----------------
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, btpType)
                 ConvertBytesToData(value, usmIndex)

@@ -184,7 +184,7 @@ Imports System.ComponentModel
     Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
             ' With btmSetVal 1 nothing is appended and lmData is returned as it stands.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ' Field order here must match the setter below. The setter starts reading at
                 ' the block type and does not read back the &H60 written first.
                 ConvertDataToBytes(lmData, &H60)
@@ -203,7 +203,7 @@ Imports System.ComponentModel
         Set(ByVal value As List(Of Byte))
 
             ' With btmSetVal 1 every field is left unchanged.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)
 

@@ -105,7 +105,7 @@ Public Class clsProportionalIntegralDerivative : Inherits clsCoil
         Get
             ' A btmSetVal of 1 skips both reading and writing, so the list is returned or left
             ' unchanged.
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ' This field order is the byte layout of the block; the setter reads the same
                 ' fields in the same order from the block type on, so changing one order without
                 ' the other shifts every later field.
@@ -125,7 +125,7 @@ Public Class clsProportionalIntegralDerivative : Inherits clsCoil
         End Get
 
         Set(ByVal value As System.Collections.Generic.List(Of Byte))
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)
                 ConvertBytesToData(value, ossmSetPoint)

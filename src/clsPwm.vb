@@ -28,7 +28,7 @@
     ''' </summary>
     Public Overrides Property lpData(Optional ByVal btmSetVal As Byte = 0) As List(Of Byte)
         Get
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertDataToBytes(lmData, CByte(96))
                 ConvertDataToBytes(lmData, btmBlockType)
                 ConvertDataToBytes(lmData, usmIndex)
@@ -36,7 +36,7 @@
             Return lmData
         End Get
         Set(ByVal value As List(Of Byte))
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)
             End If

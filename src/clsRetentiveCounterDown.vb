@@ -130,7 +130,7 @@ Public Class clsRetentiveCounterDown
         Get
             'Create Template : Always create template. It will automatically decide if memory 
             'alloc is required or not
-            If btmSetVal = 1 Then
+            If btmSetVal = enmFileType.TopologyVarFileType Then
                 ' Selector 1 gives the preset bytes. Any other value gives the header byte, block
                 ' type and index, and the setter reads type and index in that order.
                 ConvertDataToBytes(lmData, ousmSV)
@@ -145,7 +145,7 @@ Public Class clsRetentiveCounterDown
         End Get
         Set(ByVal value As List(Of Byte))
             'Parse the incoming byte list 
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)
             Else

@@ -123,7 +123,7 @@ Public Class clsRetentiveCounterUp
         Get
             'Create Template : Always create template. It will automatically decide if memory 
             'alloc is required or not
-            If btmSetVal = 1 Then
+            If btmSetVal = enmFileType.TopologyVarFileType Then
                 'Save the SV Value for creating file
                 ConvertDataToBytes(lmData, ousmSV)
             Else
@@ -139,7 +139,7 @@ Public Class clsRetentiveCounterUp
         End Get
         Set(ByVal value As List(Of Byte))
             'Parse the incoming byte list 
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)
             Else

@@ -159,7 +159,7 @@ Public Class clsRetentiveCounterUpDown
         Get
             'Create Template : Always create template. It will automatically decide if memory 
             'alloc is required or not
-            If btmSetVal = 1 Then
+            If btmSetVal = enmFileType.TopologyVarFileType Then
                 'Save Up/Down Threshold Values
                 '-------------------------------
                 ConvertDataToBytes(lmData, ousmUpThreshold)
@@ -179,7 +179,7 @@ Public Class clsRetentiveCounterUpDown
         End Get
         Set(ByVal value As List(Of Byte))
             'Parse the incoming byte list 
-            If btmSetVal <> 1 Then
+            If btmSetVal <> enmFileType.TopologyVarFileType Then
                 ''Read block and index
                 ConvertBytesToData(value, btmBlockType)
                 ConvertBytesToData(value, usmIndex)

@@ -665,7 +665,7 @@ Partial Public Class frmDrawLadder
         For Each ovBlock As clsCoil In lmBlocks
             ovBlock.Init()
         Next
-        For btValType As Byte = 0 To 2
+        For btValType As Byte = ValueType.CounterValue To ValueType.OpOperand
             For Each ovBlock As clsCoil In lmBlocks
                 ovBlock.AssignVarAddr(usAddr, btValType)
             Next
@@ -681,7 +681,7 @@ Partial Public Class frmDrawLadder
                         If ovCell.uspIndex <> 0 Then Continue For
                         ovCell = CType(ovCell, clsCoilPin).SfbCoil
                     End If
-                    For Each btSetVal As Byte In New Byte() {0, 1}
+                    For Each btSetVal As Byte In New Byte() {enmFileType.LadderFileType, enmFileType.TopologyVarFileType}
                         ovCell.ClearlpData()
                         lbImage.AddRange(ovCell.lpData(btSetVal))
                     Next

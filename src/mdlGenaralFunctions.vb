@@ -215,7 +215,7 @@ Public Module mdlGenaralFunctions
         Dim lmBlockData As New List(Of Byte())
         For Each ovBlock As clsCoil In ovGrid.GetBlocks()
             ovBlock.ClearlpData()
-            lmBlockData.Add(ovBlock.lpData(0).ToArray())
+            lmBlockData.Add(ovBlock.lpData(enmFileType.LadderFileType).ToArray())
         Next
         Using fsFile As New FileStream(strvPath, FileMode.Create)
             Dim bfWriter As New BinaryFormatter
@@ -248,7 +248,7 @@ Public Module mdlGenaralFunctions
             Dim lmData As New List(Of Byte)(lmBlockData(ilBlock))
             If lmData.Count > 0 Then
                 lmData.RemoveAt(0)
-                lmBlocks(ilBlock).lpData(0) = lmData
+                lmBlocks(ilBlock).lpData(enmFileType.LadderFileType) = lmData
             End If
         Next
     End Sub
