@@ -239,7 +239,7 @@ Public Class clsRetentiveCounterUp
             End If
             'Assign the CV address 
             '-------------------------------
-            ousmCV.AssignVarAddr(usrAddr, ucvValType, New clsVar((7), (0), ousmCV.usmAddr))
+            ousmCV.AssignVarAddr(usrAddr, ucvValType, New clsVar(7, 0, ousmCV.usmAddr))
 
         ElseIf ucvValType = ValueType.PresetValue Then
             'FIrst Assign the SV

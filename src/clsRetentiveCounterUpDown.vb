@@ -291,7 +291,7 @@ Public Class clsRetentiveCounterUpDown
                 blnmCVFlag = True
             End If
             'Assign the CV address 
-            ousmCV.AssignVarAddr(usrAddr, ucvValType, New clsVar((7), (0), ousmCV.usmAddr))
+            ousmCV.AssignVarAddr(usrAddr, ucvValType, New clsVar(7, 0, ousmCV.usmAddr))
 
         ElseIf ucvValType = ValueType.PresetValue Then
             'Assign the SV 
