@@ -12,18 +12,18 @@ Public Class UpdateLanguage
         ' Any exception, such as a Tag that is Nothing, ends the whole pass. Elements already
         ' handled keep their new text and the rest keep the old.
         Try
-            Dim control As New Control
-            Dim control2 As New Control
-            Dim control3 As New Control
-            Dim control4 As New Control
-            Dim msnu As New MenuStrip
-            Dim ToolStripContainer1 As New ToolStripContainer
-            Dim toost As New ToolStrip
-            Dim objitm As Object = New Object
-            Dim objitm2 As Object = New Object
-            Dim objitm3 As Object = New Object
-            Dim objitm8 As Object = New Object
-            Dim buton As Object = New Object
+            Dim control As Control
+            Dim control2 As Control
+            Dim control3 As Control
+            Dim control4 As Control
+            Dim msnu As MenuStrip
+            Dim ToolStripContainer1 As ToolStripContainer
+            Dim toost As ToolStrip
+            Dim objitm As Object
+            Dim objitm2 As Object
+            Dim objitm3 As Object
+            Dim objitm8 As Object
+            Dim buton As Object
             ' The form's Tag must hold a resource key, the same as every element below.
             frm.Text = ResrcF.GetString(frm.Tag) 'задаємо назву для форми
 

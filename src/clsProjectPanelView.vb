@@ -275,10 +275,10 @@ Public Class clsProjectPanelView
             ' Catch below reports it.
             Dim rm As New System.Resources.ResourceManager("Main.Strings", GetType(frmMain).Assembly)
 
-            Dim tnF As New TreeNode
-            Dim tnC As New TreeNode
-            Dim tnCC As New TreeNode
-            Dim tnCCC As New TreeNode
+            Dim tnF As TreeNode
+            Dim tnC As TreeNode
+            Dim tnCC As TreeNode
+            Dim tnCCC As TreeNode
 
             ' Exactly four levels are captioned, matching the depth built above: root,
             ' libraries node, library, block. A node nested any deeper would keep its empty
