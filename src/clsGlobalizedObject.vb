@@ -119,7 +119,6 @@ Public Class clsGlobalizedObject
             ' The wrapped set is built once per instance and reused. Properties added to the
             ' type later are not picked up by an existing instance.
             If (globalizedProps Is Nothing) Then
-                props = New PropertyDescriptorCollection(CType(Nothing, PropertyDescriptor()))
                 ' True bypasses this class's own GetProperties, so this call gets the plain
                 ' reflected properties without recursing.
                 props = TypeDescriptor.GetProperties(Me, True)
@@ -155,7 +154,6 @@ Public Class clsGlobalizedObject
             ' Only do this if globalizedProps hasn't
             ' been initialized yet.
             If (globalizedProps Is Nothing) Then
-                props = New PropertyDescriptorCollection(CType(Nothing, PropertyDescriptor()))
                 props = TypeDescriptor.GetProperties(Me, True)
                 globalizedProps = New PropertyDescriptorCollection(CType(Nothing, PropertyDescriptor()))
                 For Each prop In props

@@ -345,12 +345,9 @@ Partial Public Class frmDrawLadder
 
     Private Sub ctxtmnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctxtmnuHelp.Click
 
-        Dim c As System.Drawing.Point
-        c.X = 0
-        c.Y = 0
         ' The handler reads neither the sender nor the event arguments, so a new PictureBox and
         ' the point (0,0) only fill the signature.
-        picDrawLadder_HelpRequested(New System.Windows.Forms.PictureBox, New HelpEventArgs(c))
+        picDrawLadder_HelpRequested(New System.Windows.Forms.PictureBox, New HelpEventArgs(Point.Empty))
 
     End Sub
 
