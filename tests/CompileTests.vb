@@ -1,5 +1,5 @@
 ''' <summary>
-''' J5: the editor's compile; J13: the register block commands of clsStrFun.
+''' The editor's compile, and the register block commands of clsStrFun.
 ''' </summary>
 <TestFixture()>
 Public Class CompileTests

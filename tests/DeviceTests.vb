@@ -1,5 +1,5 @@
 ''' <summary>
-''' J10: the device commands over the serial link, against the PLC stand-in joined by socat to a
+''' The device commands over the serial link, against the PLC stand-in joined by socat to a
 ''' pseudo-terminal, and a second pseudo-terminal with no device behind it.
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)>

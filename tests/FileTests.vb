@@ -1,5 +1,5 @@
 ''' <summary>
-''' J6: save and open; J7: undo and redo; J12: Retain SFB Set Value.
+''' Save and open, undo and redo, and Retain SFB Set Value.
 ''' </summary>
 <TestFixture()>
 Public Class FileTests

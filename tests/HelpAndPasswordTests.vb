@@ -1,5 +1,5 @@
 ''' <summary>
-''' J9: the help id of the item selected; J11: the ladder's password.
+''' The help id of the item selected, and the ladder's password.
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)>
 Public Class HelpAndPasswordTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J2 and J8: building a ladder in the editor, the blocks' data, paging, and the simulator's
+''' Building a ladder in the editor, the blocks' data, paging, and the simulator's
 ''' condition stack the blocks' Evaluate rests on.
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J3: a block's properties as the property window gets them, the type converters' choices, and
+''' A block's properties as the property window gets them, the type converters' choices, and
 ''' the menus ShowConfigureWindow enables.
 ''' </summary>
 <TestFixture()>

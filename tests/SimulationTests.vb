@@ -1,5 +1,5 @@
 ''' <summary>
-''' J4: the editor's simulation, scanning the ladder through the grid's own scan and the blocks'
+''' The editor's simulation, scanning the ladder through the grid's own scan and the blocks'
 ''' Evaluate.
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)>

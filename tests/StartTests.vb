@@ -1,5 +1,5 @@
 ''' <summary>
-''' J1: the start's main window, editor, tools, information and property windows.
+''' The start's main window, editor, tools, information and property windows.
 ''' </summary>
 <TestFixture(), Apartment(Threading.ApartmentState.STA)>
 Public Class StartTests
