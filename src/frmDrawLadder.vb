@@ -29,7 +29,7 @@ Partial Public Class frmDrawLadder
     ''' <summary>
     ''' Used here to flag an unsaved change when the retain option is switched.
     ''' </summary>
-    Public WithEvents MyApp As clsSaveFlag
+    Public WithEvents omSaveFlag As clsSaveFlag
 
     '''**********************************************************************************************************************
     ''' Type      : Module Level Variable  
@@ -391,7 +391,7 @@ Partial Public Class frmDrawLadder
         blnmSFBRetainValue = Me.mnuToolsRetainSFBSetValue.Checked
         ' Marks the document as changed before UpdateSavebtn, so the save button reflects the new
         ' option.
-        MyApp.SaveUndoRedoFlag = True
+        omSaveFlag.SaveUndoRedoFlag = True
         frmMain.UpdateSavebtn()
     End Sub
 
@@ -416,8 +416,8 @@ Partial Public Class frmDrawLadder
     Public Sub New()
         InitializeComponent()
         omLadderData = New clsGrid
-        MyApp = New clsSaveFlag(Me)
-        MyApp_SaveFlagChanged(False)
+        omSaveFlag = New clsSaveFlag(Me)
+        omSaveFlag_SaveFlagChanged(False)
         mnuDbgStopScan.Enabled = False
     End Sub
 
@@ -468,7 +468,7 @@ Partial Public Class frmDrawLadder
                 omLadderData(New Point(clsGrid.NUM_OF_COLUMNS - 1, ptvPos.Y + usvPin)) = New clsCoilPin(omLadderData, ovCoil, usvPin)
             Next
         End If
-        MyApp.SaveUndoRedoFlag = True
+        omSaveFlag.SaveUndoRedoFlag = True
         UpdateScrollBars()
         picDrawLadder.Invalidate()
     End Sub
@@ -701,11 +701,11 @@ Partial Public Class frmDrawLadder
     ''' <summary>
     ''' Follows the unsaved flag and the history: Save, Undo and Redo, and the ladder drawn anew.
     ''' </summary>
-    Private Sub MyApp_SaveFlagChanged(ByVal blnvUnsaved As Boolean) Handles MyApp.SaveFlagChanged
-        mnuEditUndo.Enabled = MyApp.CanUndo
-        ctxtmnuUndo.Enabled = MyApp.CanUndo
-        mnuEditRedo.Enabled = MyApp.CanRedo
-        ctxtmnuRedo.Enabled = MyApp.CanRedo
+    Private Sub omSaveFlag_SaveFlagChanged(ByVal blnvUnsaved As Boolean) Handles omSaveFlag.SaveFlagChanged
+        mnuEditUndo.Enabled = omSaveFlag.CanUndo
+        ctxtmnuUndo.Enabled = omSaveFlag.CanUndo
+        mnuEditRedo.Enabled = omSaveFlag.CanRedo
+        ctxtmnuRedo.Enabled = omSaveFlag.CanRedo
         frmMain.UpdateSavebtn()
         UpdateScrollBars()
         picDrawLadder.Invalidate()
@@ -718,7 +718,7 @@ Partial Public Class frmDrawLadder
         WriteFile(strvPath, omLadderData, enmFileType.LadderFileType)
         strmFilePath = strvPath
         Text = IO.Path.GetFileName(strvPath)
-        MyApp.SaveUndoRedoFlag = False
+        omSaveFlag.SaveUndoRedoFlag = False
     End Sub
 
     ''' <summary>
@@ -730,11 +730,11 @@ Partial Public Class frmDrawLadder
         For Each ovBlock As clsCoil In omLadderData.GetBlocks()
             ovBlock.ReConfigureVariables()
         Next
-        MyApp = New clsSaveFlag(Me)
+        omSaveFlag = New clsSaveFlag(Me)
         strmFilePath = strvPath
         Text = IO.Path.GetFileName(strvPath)
         mnuPass.Visible = omLadderData.strmPassword <> ""
-        MyApp_SaveFlagChanged(False)
+        omSaveFlag_SaveFlagChanged(False)
     End Sub
 
     ''' <summary>
@@ -789,7 +789,7 @@ Partial Public Class frmDrawLadder
     ''' Closing a ladder with changes not saved asks first whether to save them.
     ''' </summary>
     Private Sub frmDrawLadder_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If Not MyApp.SaveUndoRedoFlag Then Exit Sub
+        If Not omSaveFlag.SaveUndoRedoFlag Then Exit Sub
         Select Case MessageBox.Show(Text & ": " & ResrcF.GetString("msgSaveChanges"), "PL-Soft", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             Case DialogResult.Yes
                 e.Cancel = Not Save()
@@ -803,12 +803,12 @@ Partial Public Class frmDrawLadder
     ''' cell under the cursor.
     ''' </summary>
     Public Sub Undo() Handles mnuEditUndo.Click, ctxtmnuUndo.Click
-        MyApp.Undo()
+        omSaveFlag.Undo()
         ContextHandler(picDrawLadder, New EventArgs)
     End Sub
 
     Public Sub Redo() Handles mnuEditRedo.Click, ctxtmnuRedo.Click
-        MyApp.Redo()
+        omSaveFlag.Redo()
         ContextHandler(picDrawLadder, New EventArgs)
     End Sub
 
@@ -909,7 +909,7 @@ Partial Public Class frmDrawLadder
         If strvNew <> strvConfirm Then Return ResrcF.GetString("msgPasswordMismatch")
         omLadderData.strmPassword = strvNew
         mnuPass.Visible = strvNew <> ""
-        MyApp.SaveUndoRedoFlag = True
+        omSaveFlag.SaveUndoRedoFlag = True
         frmMain.UpdateSavebtn()
         Return ""
     End Function

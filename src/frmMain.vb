@@ -98,9 +98,9 @@ Public Class frmMain
     ''' </summary>
     Public Sub UpdateSavebtn() Handles Me.MdiChildActivate
         Dim frmEditor As frmDrawLadder = ActiveChild()
-        tlbSavebtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.MyApp.SaveUndoRedoFlag
-        tlbUndobtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.MyApp.CanUndo
-        tlbRedobtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.MyApp.CanRedo
+        tlbSavebtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.omSaveFlag.SaveUndoRedoFlag
+        tlbUndobtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.omSaveFlag.CanUndo
+        tlbRedobtn.Enabled = frmEditor IsNot Nothing AndAlso frmEditor.omSaveFlag.CanRedo
         If frmEditor IsNot Nothing Then frmEditor.mnuFileSave.Enabled = tlbSavebtn.Enabled
     End Sub
 

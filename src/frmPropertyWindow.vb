@@ -16,7 +16,7 @@ Public Class frmPropertyWindow
     End Sub
 
     Private Sub pgProperties_PropertyValueChanged(ByVal s As Object, ByVal e As PropertyValueChangedEventArgs) Handles pgProperties.PropertyValueChanged
-        ActiveChild().MyApp.SaveUndoRedoFlag = True
+        ActiveChild().omSaveFlag.SaveUndoRedoFlag = True
         frmMain.UpdateSavebtn()
         ActiveChild().picDrawLadder.Invalidate()
     End Sub

@@ -18,11 +18,11 @@ Public Class FileTests
         Dim ovDivisor As New clsVar(enmAddType.Number, 3)
         ovDivisor.btmSourceType = enmItemType.C
         ovModulus.opSrc2Add = ovDivisor
-        Assert.That(frmmEditor.MyApp.SaveUndoRedoFlag And Main.My.MyProject.Forms.frmMain.tlbSavebtn.Enabled, [Is].True)
+        Assert.That(frmmEditor.omSaveFlag.SaveUndoRedoFlag And Main.My.MyProject.Forms.frmMain.tlbSavebtn.Enabled, [Is].True)
 
         Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "MainTests", "ladder.lad")
         frmmEditor.SaveFile(strPath)
-        Assert.That(frmmEditor.MyApp.SaveUndoRedoFlag Or Main.My.MyProject.Forms.frmMain.tlbSavebtn.Enabled, [Is].False)
+        Assert.That(frmmEditor.omSaveFlag.SaveUndoRedoFlag Or Main.My.MyProject.Forms.frmMain.tlbSavebtn.Enabled, [Is].False)
 
         Dim frmOpened As frmDrawLadder = Main.My.MyProject.Forms.frmMain.OpenFile(strPath)
         Dim ovOpened As clsGrid = frmOpened.omLadderData
@@ -59,7 +59,7 @@ Public Class FileTests
         frmmEditor.strmFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "MainTests", "first.lad")
         frmOther.strmFilePath = IO.Path.Combine(IO.Path.GetTempPath(), "MainTests", "other.lad")
         PressShortcut(frmOther, Keys.Control Or Keys.S)
-        Assert.That(frmOther.Text = "other.lad" And frmmEditor.MyApp.SaveUndoRedoFlag, [Is].True, "Ctrl+S saves the ladder in front")
+        Assert.That(frmOther.Text = "other.lad" And frmmEditor.omSaveFlag.SaveUndoRedoFlag, [Is].True, "Ctrl+S saves the ladder in front")
         PressShortcut(frmOther, Keys.F7)
         Assert.That(Main.My.MyProject.Forms.frmInfoWindow.lmEntries.Single().strpDescription, [Is].EqualTo(String.Format(ResrcF.GetString("msgProgramSize"), frmOther.Compile().Count)), "F7 compiles it")
         frmmEditor.SingleScan()
@@ -108,20 +108,20 @@ Public Class FileTests
         Assert.That(Main.My.MyProject.Forms.frmPropertyWindow.pgProperties.SelectedObject, [Is].SameAs(BlockAt(0)), "the property window shows the ladder's block")
         frmmEditor.Undo()
         Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsBlankSpace)))
-        Assert.That(frmmEditor.MyApp.CanUndo, [Is].False)
+        Assert.That(frmmEditor.omSaveFlag.CanUndo, [Is].False)
         PressKey(Keys.Control Or Keys.Y)
         Assert.That(BlockAt(0), [Is].InstanceOf(GetType(clsInput)))
         Assert.That(BlockAt(1), [Is].InstanceOf(GetType(clsBlankSpace)))
-        Assert.That(frmmEditor.MyApp.CanRedo, [Is].True)
+        Assert.That(frmmEditor.omSaveFlag.CanRedo, [Is].True)
         frmmEditor.PlaceBlock(New clsInput(frmmEditor.omLadderData), New Point(0, 2))
-        Assert.That(frmmEditor.MyApp.CanRedo, [Is].False)
+        Assert.That(frmmEditor.omSaveFlag.CanRedo, [Is].False)
     End Sub
 
     <Test()>
     Public Sub RetainOptionFollowsTheMenuAndMarksTheLadderUnsaved()
         frmmEditor.mnuToolsRetainSFBSetValue.PerformClick()
         Assert.That(blnmSFBRetainValue, [Is].True)
-        Assert.That(frmmEditor.MyApp.SaveUndoRedoFlag, [Is].True)
+        Assert.That(frmmEditor.omSaveFlag.SaveUndoRedoFlag, [Is].True)
         frmmEditor.mnuToolsRetainSFBSetValue.PerformClick()
         Assert.That(blnmSFBRetainValue, [Is].False)
     End Sub

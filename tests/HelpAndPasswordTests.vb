@@ -29,7 +29,7 @@ Public Class HelpAndPasswordTests
         Dim frmEditor As frmDrawLadder = Main.My.MyProject.Forms.frmMain.OpenEditor()
         Assert.That(frmEditor.SetPassword("", "plc1", "plc1"), [Is].EqualTo(""))
         Assert.That(frmEditor.omLadderData.strmPassword, [Is].EqualTo("plc1"))
-        Assert.That(frmEditor.mnuPass.Visible And frmEditor.MyApp.SaveUndoRedoFlag, [Is].True)
+        Assert.That(frmEditor.mnuPass.Visible And frmEditor.omSaveFlag.SaveUndoRedoFlag, [Is].True)
 
         Assert.That(frmEditor.SetPassword("wrong", "plc2", "plc2"), [Is].EqualTo(ResrcF.GetString("msgWrongPassword")))
         Assert.That(frmEditor.SetPassword("plc1", "plc2", "plc3"), [Is].EqualTo(ResrcF.GetString("msgPasswordMismatch")))
