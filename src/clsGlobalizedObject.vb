@@ -70,7 +70,7 @@ Public Class clsGlobalizedObject
         ' The default property is the first wrapped descriptor in the cached collection, in
         ' the order TypeDescriptor returned them. This assumes the type exposes at least one
         ' property.
-        Return CType(CType(Me, ICustomTypeDescriptor).GetProperties(CType(Nothing, Attribute())), PropertyDescriptorCollection)(0)
+        Return GetProperties(CType(Nothing, Attribute()))(0)
     End Function
 
     '*************************************************************************
