@@ -9,7 +9,6 @@ Imports System.IO.Ports
 ''' </summary>
 Public Class clsPlcLink
     Public Const STX As Byte = 2
-    Public Const ACK As Byte = 6
     Public Const NAK As Byte = &H15
     Private Const TIME_OUT As Integer = 1000
 
