@@ -662,7 +662,7 @@ Partial Public Class frmDrawLadder
         For Each ovBlock As clsCoil In lmBlocks
             ovBlock.Init()
         Next
-        For btValType As Byte = ValueType.CounterValue To ValueType.OpOperand
+        For btValType As Byte = 0 To 2
             For Each ovBlock As clsCoil In lmBlocks
                 ovBlock.AssignVarAddr(usAddr, btValType)
             Next
